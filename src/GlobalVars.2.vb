@@ -120,6 +120,22 @@ Partial Module GlobalVars
     End Function
 
     ''' <summary>
+    ''' The COM port number of the adapter, found as IsPL2303Available finds it, taken from the
+    ''' "(COMn)" in its name; "" when there is none.
+    ''' </summary>
+    Public Function GetPl2303Ports() As String
+        Dim WmiSearc As New System.Management.ManagementObjectSearcher("Select * from Win32_PnPEntity")
+        For Each EnumItem As System.Management.ManagementObject In WmiSearc.Get()
+            If EnumItem.ToString.Contains("VID_067B&PID_2303") Then
+                Dim PortName As String = CStr(EnumItem("Name"))
+                Dim PortStart As Integer = PortName.LastIndexOf("(COM")
+                If PortStart >= 0 Then Return PortName.Substring(PortStart + 4).TrimEnd(")"c)
+            End If
+        Next
+        Return ""
+    End Function
+
+    ''' <summary>
     ''' Only stores the text in EventMsg and raises no event, so a second call replaces a message
     ''' not yet read.
     ''' </summary>

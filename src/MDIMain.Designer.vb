@@ -153,8 +153,8 @@ Partial Class mdiMain
     Public configText As String = ""
     Private FIleCounter As Long
     Private FIlePrefix As String
-    Private CodeTextBoxItemIndex As Byte = 1
-    Private CommandTransferTBIndex As Byte = 4
+    Private CodeTextBoxItemIndex As Byte = 5
+    Private CommandTransferTBIndex As Byte = 3
     Dim m_ChildFormNumber As Integer
 #End Region
 

@@ -65,6 +65,7 @@ Partial Public Class mdiMain
     Dim txt = objReader.ReadToEnd()
 
     Dim child = New frmMain
+    ChildForm = child
     child.MdiParent = Me
     m_ChildFormNumber += 1
     child.Text = FileName
@@ -220,7 +221,6 @@ NotExist:
       Directory.CreateDirectory(CompilePath)
     End If
 
-    Directory.GetAccessControl(CompilePath)
     ' Later relative paths resolve inside the build folder.
     Directory.SetCurrentDirectory(CompilePath)
 

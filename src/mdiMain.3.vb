@@ -68,7 +68,8 @@ Partial Public Class mdiMain
             ' "Blink.qcr" becomes "Blink" plus a newline.
             Dim FileName As String = Mid(nFiles.Name, 1, nFiles.Name.Length - 4) & ControlChars.NewLine
             Dim FileAddItem As New ToolStripMenuItem(FileName)
-            Dim Pt As Integer = ExamplesGrid.CurrentCellAddress.Y
+            ' Mono gives no current cell (-1) before the grid is shown; the first row is meant.
+            Dim Pt As Integer = Math.Max(ExamplesGrid.CurrentCellAddress.Y, 0)
             ExamplesGrid.Rows.Insert(Pt)
             ExamplesGrid.Rows.Item(Pt).Cells(0).Value = FileName
             ExamplesGrid.Rows.Item(Pt).Cells(1).Value = nFiles.FullName

@@ -382,13 +382,15 @@ Partial Public Class mdiMain
         Dim fileContents As String
         fileContents = ""
 
-        fileContents = "cd " & Chr(34) & CompilePath & Chr(34) & vbCrLf
+        fileContents = "cd " & Chr(34) & CompilePath & Chr(34) & Environment.NewLine
         ' Only the compiler's standard error goes to output.txt, which is the only file parsed
         ' below.
-        fileContents = fileContents & "make all 2> output.txt" & vbCrLf
+        fileContents = fileContents & "make all 2> output.txt" & Environment.NewLine
         SaveTextToFile(fileContents, CompilePath & "\runCompile.bat", "")
 
         Dim Psi As New System.Diagnostics.ProcessStartInfo(CompilePath & "\runCompile.bat")
+        ' Where the OS is not Windows, sh runs the batch file's commands.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Psi = New System.Diagnostics.ProcessStartInfo("sh", "runCompile.bat")
         Psi.CreateNoWindow = True
         Psi.WindowStyle = ProcessWindowStyle.Hidden
         Psi.WorkingDirectory = CompilePath

@@ -282,6 +282,16 @@ Partial Public Class mdiMain
     End Sub
 
 
+    Private Sub FindToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FindToolStripMenuItem.Click
+        If ActiveMdiChild Is Nothing Then Exit Sub
+        ChildForm.rtbMain.FindReplace.ShowFind()
+    End Sub
+
+    Private Sub ReplaceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReplaceToolStripMenuItem.Click
+        If ActiveMdiChild Is Nothing Then Exit Sub
+        ChildForm.rtbMain.FindReplace.ShowReplace()
+    End Sub
+
     Private Sub ConfigurationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConfigurationToolStripMenuItem.Click
         If ActiveMdiChild Is Nothing Then Exit Sub
         configFileName = ActiveMdiChild.Text
@@ -695,7 +705,27 @@ ErrExit:
         MsgBox("Rhino Board not responding on COM" & CStr(CM1.CommPort) & vbCrLf + "Make sure no other USB-Serial Device is connected to your PC.", MsgBoxStyle.Critical)
     End Sub
 
-    Private Sub txtMsg_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTest.Click
+        If IsPL2303Available() Then
+            txtMsg.Text = "Rhino adapter found"
+        Else
+            txtMsg.Text = "No Rhino Detected."
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' What the board sends is shown in txtComin. An answer while tmrRhinoDetect waits after the
+    ''' reset means the boot loader is ready, so programming starts.
+    ''' </summary>
+    Private Sub CM1_OnComm(ByVal sender As Object, ByVal e As System.EventArgs) Handles CM1.OnComm
+        txtComin.AppendText(CM1.Input)
+        If tmrRhinoDetect.Enabled Then
+            RaiseEventInMain("Program")
+            Main_Events()
+        End If
+    End Sub
+
+    Private Sub txtMsg_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMsg.TextChanged
         ' Turning the timer off and on restarts its interval, so the message clears one full
         ' interval after the last change.
         tmrMsg.Enabled = False

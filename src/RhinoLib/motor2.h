@@ -1,0 +1,13 @@
+/* Two motors, left and right, with speed 0 to 100 (PWM on PB3 and PD7). */
+void MOTORINIT(void);
+void LEFT(unsigned char speed);
+void RIGHT(unsigned char speed);
+void FORWARD(unsigned char speed);
+void BACKWARD(unsigned char speed);
+void LMF(unsigned char speed);
+void LMB(unsigned char speed);
+void RMF(unsigned char speed);
+void RMB(unsigned char speed);
+void STOP(void);
+void LMS(void);
+void RMS(void);
