@@ -27,7 +27,7 @@ Namespace MSCommLib
                 If value Then
                     Dim DevicePath As String = Environment.GetEnvironmentVariable("QUICKC_COM" & CommPort)
                     If String.IsNullOrEmpty(DevicePath) Then Throw New IOException("COM" & CommPort & " does not exist")
-                    WriteStream = New FileStream(DevicePath, FileMode.Open, FileAccess.Write)
+                    WriteStream = New FileStream(DevicePath, FileMode.Open, FileAccess.Write, FileShare.ReadWrite)
                     SyncLock Received
                         Received.Clear()
                     End SyncLock
@@ -85,7 +85,7 @@ Namespace MSCommLib
                 End If
                 Readers(DevicePath) = Me
             End SyncLock
-            Dim ReadStream As New FileStream(DevicePath, FileMode.Open, FileAccess.Read)
+            Dim ReadStream As New FileStream(DevicePath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             Dim ReadThread As New Thread(Sub() ReadLoop(DevicePath, ReadStream))
             ReadThread.IsBackground = True
             ReadThread.Start()
