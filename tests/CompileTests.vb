@@ -36,4 +36,56 @@ Public Class CompileTests
         Assert.Equal("Compile Successful - " & Size & " Bytes", Ui(Function() Ide().txtMsg.Text))
         Assert.Equal(Size, Ui(Function() BootLoadSize))
     End Sub
+
+    <Fact>
+    Public Sub ErrorsAndWarningsAreListedWithTheUsersLineNumbersAndLeadToTheLine()
+        NewProject("int main(void)" & vbCrLf & "{" & vbCrLf & vbTab & "int x = ""a"";" & vbCrLf & vbTab & "undeclared_x = 5;" & vbCrLf & vbTab & "while(1);" & vbCrLf & "}" & vbCrLf, "LCD", "UART")
+        Ui(Sub() Ide().cmdCompile.PerformClick())
+        Dim Rows As List(Of String) = Output()
+        Assert.Contains(Rows, Function(r) r.StartsWith("QuickC - 3 warning:"))
+        Assert.Contains(Rows, Function(r) r.StartsWith("QuickC - 4 error:") AndAlso r.Contains("undeclared_x"))
+        Assert.DoesNotContain(Rows, Function(r) r.StartsWith("Compile Successful"))
+        Assert.Contains(Messages, Function(m) m.Contains("There are errors in code"))
+        Assert.Equal(0, Ui(Function() BootLoadSize))
+        ' Double-clicking the error row puts the caret at the start of line 4.
+        Dim Row As Integer = Rows.FindIndex(Function(r) r.Contains("error"))
+        Ui(Sub() Ide().dgrid.CurrentCell = Ide().dgrid.Rows(Row).Cells(0))
+        CallPrivate(Ide(), "dgrid_CellDoubleClick", Ide().dgrid, New DataGridViewCellEventArgs(0, Row))
+        Dim Caret As Integer = Ui(Function() Editor().rtbMain.Caret.Position)
+        Assert.Equal(vbTab & "undeclared_x", Ui(Function() Editor().rtbMain.Text.Substring(Caret, 13)))
+    End Sub
+
+    <Fact>
+    Public Sub EverySnippetOfEveryModuleCompilesWithItsModuleChosen()
+        Dim Failed As New List(Of String)
+        For Each ModuleName As String In {"UART", "REMOTE", "ADC", "LCD", "PSX", "Motor1", "Motor2", "Motor3", "Motor4", "Stepper1", "Stepper2", "Servo1", "Servo2", "Servo3", "Servo4", "Sharp", "UltrasonicSensor", "I2C", "I2C_Slave", "I2CServo", "IOA"}
+            CloseAll()
+            NewProject(Nothing, ModuleName)
+            Dim Code As String = "int main(void)" & vbCrLf & "{" & vbCrLf & vbTab & "unsigned char String1[8];" & vbCrLf & vbTab & "int x;" & vbCrLf & vbTab & "INIT();" & vbCrLf
+            For Each Snippet As String In TreeEntries()
+                Code &= vbTab & If(Snippet.EndsWith(";"), Snippet, "x = " & Snippet & ";") & vbCrLf
+            Next
+            Ui(Sub() Editor().rtbMain.Text = Code & vbTab & "return x + String1[0];" & vbCrLf & "}" & vbCrLf)
+            Ui(Sub() Ide().cmdCompile.PerformClick())
+            If Output().Count <> 1 OrElse Not Output()(0).StartsWith("Compile Successful") Then Failed.Add(ModuleName & ": " & String.Join(" / ", Output()))
+        Next
+        Assert.Empty(Failed)
+    End Sub
+
+    <Fact>
+    Public Sub EveryShippedExampleOpensFromTheMenuWithItsModulesAndCompiles()
+        Dim Failed As New List(Of String)
+        Dim Examples = Ui(Function() CType(Ide().MenuStrip.Items.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Examples"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripMenuItem).SelectMany(Function(f) f.DropDownItems.Cast(Of ToolStripItem)).ToList())
+        Assert.Equal(6, Examples.Count)
+        For Each Example As ToolStripItem In Examples
+            CloseAll()
+            Ui(Sub() Example.PerformClick())
+            Dim Conf As String = Path.ChangeExtension(Ui(Function() Editor().Text), ".conf")
+            Dim Modules As String() = If(File.Exists(Conf), File.ReadAllLines(Conf).Where(Function(l) l.Trim() <> "").ToArray(), New String() {})
+            Assert.Equal(Modules, GridText(Ide().grdResForSave))
+            Ui(Sub() Ide().cmdCompile.PerformClick())
+            If Output().Count <> 1 OrElse Not Output()(0).StartsWith("Compile Successful") Then Failed.Add(Example.Text & ": " & String.Join(" / ", Output()))
+        Next
+        Assert.Empty(Failed)
+    End Sub
 End Class

@@ -37,6 +37,12 @@ Public Module ProgramUnderTest
                 UiThread.IsBackground = True
                 UiThread.Start()
                 If Not Started.WaitOne(60000) Then Throw New TimeoutException("the IDE did not start")
+                ' The program is closed before the process ends, so that no window is left to finalize.
+                AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                                    CloseAll()
+                                                                    Main.BeginInvoke(New MethodInvoker(AddressOf Main.Close))
+                                                                    UiThread.Join(10000)
+                                                                End Sub
             End If
         End SyncLock
         Return Main
@@ -74,9 +80,9 @@ Public Module ProgramUnderTest
     ''' <summary>Types the path into the next file dialog and confirms it.</summary>
     Public Sub AnswerFile(ByVal filePath As String)
         OnDialog(Function(f)
-                     If Not f.GetType().Name.Contains("FileDialog") Then Return False
+                     If Not f.GetType().FullName.Contains("CommonDialog") Then Return False
                      For Each Box As ComboBox In AllControls(f).OfType(Of ComboBox)()
-                         If Box.Name = "fileNameComboBox" OrElse Box.DropDownStyle = ComboBoxStyle.DropDown Then Box.Text = filePath
+                         If Box.GetType() Is GetType(ComboBox) AndAlso Box.DropDownStyle = ComboBoxStyle.DropDown Then Box.Text = filePath
                      Next
                      Return Click(f, "Save") OrElse Click(f, "Open")
                  End Function)
@@ -124,7 +130,7 @@ Public Module ProgramUnderTest
 
     Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each Open As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Open Is Main OrElse Open.IsMdiChild OrElse Not Open.Visible Then Continue For
+            If Open Is Main OrElse Open.IsMdiChild OrElse Not Open.Visible OrElse Open.GetType().Name = "BalloonWindow" Then Continue For
             If IsMessageBox(Open) Then
                 Dim Text As String = Open.Text & ": " & String.Join(" ", Open.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) CStr(f.GetValue(Open))))
                 If Not Messages.Contains(Text) Then Messages.Add(Text)

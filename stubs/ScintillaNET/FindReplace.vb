@@ -27,7 +27,8 @@ End Class
 
 Public Class FindReplaceCommands
     Private ReadOnly Editor As Scintilla
-    Private ReadOnly HighlightColor As Color = Color.Yellow
+    Private ReadOnly HighlightColor As Color = Color.Red
+    Private ReadOnly Highlighted As New List(Of Range)
 
     Friend Sub New(ByVal editor As Scintilla)
         Me.Editor = editor
@@ -67,16 +68,20 @@ Public Class FindReplaceCommands
         Recolor(Sub()
                     For Each Found As Range In ranges
                         Editor.Select(Found.Start, Found.End - Found.Start)
-                        Editor.SelectionBackColor = HighlightColor
+                        Editor.SelectionColor = HighlightColor
+                        Highlighted.Add(Found)
                     Next
                 End Sub)
     End Sub
 
     Public Sub ClearAllHighlights()
         Recolor(Sub()
-                    Editor.SelectAll()
-                    Editor.SelectionBackColor = Editor.BackColor
+                    For Each Found As Range In Highlighted
+                        Editor.Select(Found.Start, Math.Min(Found.End, Editor.TextLength) - Found.Start)
+                        Editor.SelectionColor = Editor.ForeColor
+                    Next
                 End Sub)
+        Highlighted.Clear()
     End Sub
 
     ' Colouring works through the selection; the caret, the selection and the undo history stay.

@@ -229,8 +229,9 @@ Public Class ClipboardCommands
         Editor.Copy()
     End Sub
 
+    ''' <summary>Pastes the clipboard's plain text (the RichTextBox would add a paragraph end).</summary>
     Public Sub Paste()
-        Editor.Paste()
+        Editor.SelectedText = System.Windows.Forms.Clipboard.GetText()
     End Sub
 End Class
 
