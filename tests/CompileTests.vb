@@ -56,6 +56,18 @@ Public Class CompileTests
     End Sub
 
     <Fact>
+    Public Sub ModulesChosenTogetherCompileIntoOneProgram()
+        NewProject("int main(void)" & vbCrLf & "{" & vbCrLf & vbTab & "INIT();" & vbCrLf & vbTab & "LCD_INIT(LCD_DISP_ON);" & vbCrLf & vbTab & "UART_INIT(9600);" & vbCrLf &
+                   vbTab & "ADCINIT();" & vbCrLf & vbTab & "I2C_INIT();" & vbCrLf & vbTab & "PINMODE(3,1);" & vbCrLf & vbTab & "while(1)" & vbCrLf & vbTab & "{" & vbCrLf &
+                   vbTab & vbTab & "UART_PUTCHAR(GETADC(0) + GETRANGE_GP2D12(1) + GETRANGE(3,4) + DIGITALREAD(4));" & vbCrLf & vbTab & vbTab & "LCD_PRINT(""Text"");" & vbCrLf &
+                   vbTab & vbTab & "I2C_SERVOSET(3,128);" & vbCrLf & vbTab & vbTab & "I2C_START(2+WRITE);" & vbCrLf & vbTab & "}" & vbCrLf & "}" & vbCrLf,
+                   "LCD", "UART", "ADC", "Sharp", "I2C", "I2CServo", "IOA", "UltrasonicSensor")
+        Ui(Sub() Ide().cmdCompile.PerformClick())
+        Assert.Equal(1, Output().Count)
+        Assert.StartsWith("Compile Successful", Output()(0))
+    End Sub
+
+    <Fact>
     Public Sub EverySnippetOfEveryModuleCompilesWithItsModuleChosen()
         Dim Failed As New List(Of String)
         For Each ModuleName As String In {"UART", "REMOTE", "ADC", "LCD", "PSX", "Motor1", "Motor2", "Motor3", "Motor4", "Stepper1", "Stepper2", "Servo1", "Servo2", "Servo3", "Servo4", "Sharp", "UltrasonicSensor", "I2C", "I2C_Slave", "I2CServo", "IOA"}
