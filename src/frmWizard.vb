@@ -89,8 +89,9 @@ Public Class frmWizard
         If Visible Then Close()
     End Sub
 
-    Private Sub grd_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles grd.CurrentCellDirtyStateChanged
-        If grd.IsCurrentCellDirty Then grd.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    ''' <summary>A click on a check box takes effect at once, not when the cell is left.</summary>
+    Private Sub grd_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grd.CellContentClick
+        grd.EndEdit()
     End Sub
 
     ''' <summary>A module just chosen replaces the other variant of its kind.</summary>

@@ -1285,7 +1285,6 @@ Partial Class mdiMain
         'mdiMain
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.AutoSize = True
         Me.ClientSize = New System.Drawing.Size(1360, 637)
         Me.Controls.Add(Me.CM1)
         Me.Controls.Add(Me.ExamplesGrid)

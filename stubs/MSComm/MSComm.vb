@@ -127,6 +127,11 @@ Namespace AxMSCommLib
 
         Public Event OnComm As EventHandler
 
+        ' The control is invisible at run time, as the ActiveX control is.
+        Public Sub New()
+            Visible = False
+        End Sub
+
         Public Property OcxState As AxHost.State
 
         Public Property CommPort As Short
@@ -143,6 +148,7 @@ Namespace AxMSCommLib
                 Return Port.PortOpen
             End Get
             Set(ByVal value As Boolean)
+                If Not IsHandleCreated Then CreateHandle()
                 Port.PortOpen = value
             End Set
         End Property
