@@ -164,8 +164,8 @@ Public Class EditorTests
 
     <Fact>
     Public Sub ASnippetGoesAboveTheCaretsLineWithItsTabs()
-        Dim Window As frmMain = OpenFile(Path.Combine(Folder, "tree.qcr"), "int main(void)" & vbLf & "{" & vbLf & vbTab & vbTab & "x();" & vbLf & "}")
-        Ui(Sub() Code(Window).Caret.Position = 20)
+        Dim Window As frmMain = OpenFile(Path.Combine(Folder, "tree.qcr"), "int main(void)" & vbCrLf & "{" & vbCrLf & vbTab & vbTab & "x();" & vbCrLf & "}")
+        Ui(Sub() Code(Window).Caret.Position = 22)
         CallPrivate(Window, "rtbMain_LostFocus", Code(Window), EventArgs.Empty)
         Dim Tree As TreeView = Ide().tree
         Ui(Sub() Tree.SelectedNode = Tree.Nodes(1).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "LED1ON();"))

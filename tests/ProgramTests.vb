@@ -80,6 +80,19 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub TheLastPartPageCountsAsAWholePage()
+        For Each Size As Integer In {256, 257}
+            Ui(Sub()
+                   BootLoadSize = Size
+                   Mainhex = New Byte(Size - 1) {}
+                   Ide().ProgramMCU()
+               End Sub)
+            Assert.Equal(If(Size = 256, 2, 3), Ui(Function() PagEs))
+            Assert.Equal(PagEs, Ui(Function() Ide().PrG1.Maximum))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub GetPl2303PortsGivesTheAdaptersPortNumberOrNothing()
         Environment.SetEnvironmentVariable("QUICKC_PNP", "ACPI\PNP0501\1|Communications Port (COM1);" & Adapter.Replace("COM3", "COM12"))
         Assert.Equal("12", GetPl2303Ports())
