@@ -96,10 +96,12 @@ Public Class ProgramTests
     Public Sub GetPl2303PortsGivesTheAdaptersPortNumberOrNothing()
         Environment.SetEnvironmentVariable("QUICKC_PNP", "ACPI\PNP0501\1|Communications Port (COM1);" & Adapter.Replace("COM3", "COM12"))
         Assert.Equal("12", GetPl2303Ports())
-        Assert.True(IsPL2303Available())
+        Ui(Sub() Ide().cmdTest.PerformClick())
+        Assert.Equal("Rhino adapter found", Ui(Function() Ide().txtMsg.Text))
         Environment.SetEnvironmentVariable("QUICKC_PNP", "ACPI\PNP0501\1|Communications Port (COM1)")
         Assert.Equal("", GetPl2303Ports())
-        Assert.False(IsPL2303Available())
+        Ui(Sub() Ide().cmdTest.PerformClick())
+        Assert.Equal("No Rhino Detected.", Ui(Function() Ide().txtMsg.Text))
     End Sub
 
     <Fact>
