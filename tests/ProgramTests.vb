@@ -96,11 +96,11 @@ Public Class ProgramTests
     Public Sub GetPl2303PortsGivesTheAdaptersPortNumberOrNothing()
         Environment.SetEnvironmentVariable("QUICKC_PNP", "ACPI\PNP0501\1|Communications Port (COM1);" & Adapter.Replace("COM3", "COM12"))
         Assert.Equal("12", GetPl2303Ports())
-        Ui(Sub() Ide().cmdTest.PerformClick())
+        CallPrivate(Ide(), "cmdTest_Click", Ide().cmdTest, EventArgs.Empty)
         Assert.Equal("Rhino adapter found", Ui(Function() Ide().txtMsg.Text))
         Environment.SetEnvironmentVariable("QUICKC_PNP", "ACPI\PNP0501\1|Communications Port (COM1)")
         Assert.Equal("", GetPl2303Ports())
-        Ui(Sub() Ide().cmdTest.PerformClick())
+        CallPrivate(Ide(), "cmdTest_Click", Ide().cmdTest, EventArgs.Empty)
         Assert.Equal("No Rhino Detected.", Ui(Function() Ide().txtMsg.Text))
     End Sub
 
