@@ -13,12 +13,6 @@ Public Class Range
         Me.End = [end]
     End Sub
 
-    Public ReadOnly Property Text As String
-        Get
-            Return Editor.Text.Substring(Start, [End] - Start)
-        End Get
-    End Property
-
     Public Sub [Select]()
         Editor.Select(Start, [End] - Start)
         Editor.ScrollToCaret()

@@ -77,10 +77,7 @@ Public Class CharAddedEventArgs
 End Class
 
 Public Enum SmartIndent
-    None = 0
-    CPP = 1
     CPP2 = 4
-    Simple = 2
 End Enum
 
 Public Class CaretInfo
@@ -124,7 +121,6 @@ End Class
 
 Public Class MarginCollection
     Public ReadOnly Margin0 As New Margin
-    Public ReadOnly Margin1 As New Margin
     Public ReadOnly Margin2 As New Margin
 End Class
 
