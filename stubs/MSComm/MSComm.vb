@@ -78,12 +78,9 @@ Namespace MSCommLib
         ' device for the life of the program and hands its bytes to whichever port has it open.
         Private Sub StartReader(ByVal DevicePath As String)
             SyncLock Readers
-                Dim Reader As MSComm = Nothing
-                If Readers.TryGetValue(DevicePath, Reader) Then
-                    Readers(DevicePath) = Me
-                    Return
-                End If
+                Dim Known As Boolean = Readers.ContainsKey(DevicePath)
                 Readers(DevicePath) = Me
+                If Known Then Return
             End SyncLock
             Dim ReadStream As New FileStream(DevicePath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             Dim ReadThread As New Thread(Sub() ReadLoop(DevicePath, ReadStream))
