@@ -195,6 +195,8 @@ Partial Class frmMain
         '
         Me.tbtxtFind.Name = "tbtxtFind"
         Me.tbtxtFind.Size = New System.Drawing.Size(300, 25)
+        ' Mono lays the box out from its text's width (none when empty); a minimum size keeps this one.
+        Me.tbtxtFind.Control.MinimumSize = Me.tbtxtFind.Size
         '
         'tbrnFindPrevious
         '

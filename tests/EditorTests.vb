@@ -93,6 +93,9 @@ Public Class EditorTests
                                                    Editor.Select(Keep, 0)
                                                    Return Color.ToArgb()
                                                End Function)
+        ' The box is laid out on the shown toolbar with its width, so a user can click into it.
+        Assert.True(Ui(Function() Window.Visible AndAlso Window.ToolStrip1.Visible))
+        Assert.Equal(300, Ui(Function() Window.tbtxtFind.Bounds.Width))
         Ui(Sub() Window.tbtxtFind.Text = "LED1")
         Assert.Equal(Color.Red.ToArgb(), BackAt(0))
         Assert.Equal(Color.Red.ToArgb(), BackAt(20))
