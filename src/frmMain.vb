@@ -43,6 +43,11 @@ Public Class frmMain
             If ActionRes = MsgBoxResult.Yes Then
 
                 mdiMain.SaveToolStripButton.PerformClick()
+                ' A cancelled or failed save leaves the flag set, and the editor stays open.
+                If GlobalVars.EditedSave Then
+                    e.Cancel = True
+                    Exit Sub
+                End If
                 mdiMain.grdResForSave.Rows.Clear()
                 frmWizard.grd.Rows.Clear()
                 frmWizard.grdPinStatus.Rows.Clear()
@@ -85,8 +90,8 @@ Public Class frmMain
     Private Sub CalculateTabs()
         On Error Resume Next
         GlobalVars.TabsinFront = 0
-        GlobalVars.RichChar = rtbMain.Caret.Position
-        Do
+        GlobalVars.RichChar = rtbMain.Caret.Position - 1
+        Do While GlobalVars.RichChar >= 0
 
             If rtbMain.Text.Substring(GlobalVars.RichChar, 1) = vbTab Then
                 GlobalVars.TabsinFront = GlobalVars.TabsinFront + 1
@@ -100,7 +105,8 @@ Public Class frmMain
             GlobalVars.RichChar = GlobalVars.RichChar - 1
         Loop
 
-        ' The loop stops on the line feed itself, so one step forward is the start of the line.
+        ' The loop stops on the line feed itself, or before the text's first character, so one step
+        ' forward is the start of the line.
         GlobalVars.RichChar = GlobalVars.RichChar + 1
         GlobalVars.NewAdded = False
     End Sub
@@ -116,8 +122,8 @@ Public Class frmMain
         ' Recording the line start on focus loss gives the insert position used when generated
         ' code arrives later.
         CalculateTabs()
-        ' The first focus loss after a file opens clears the dirty flag that loading the text
-        ' raised.
+        ' The first focus loss after a file opens, before any edit, clears the dirty flag that
+        ' loading the text raised.
         If GlobalVars.OpeningFileFlag = True Then
             GlobalVars.EditedSave = False
             GlobalVars.OpeningFileFlag = False
@@ -149,6 +155,8 @@ Public Class frmMain
 
     Private Sub rtbMain_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtbMain.TextChanged
         GlobalVars.EditedSave = True
+        ' An edit after the file was loaded is kept for the save prompt.
+        GlobalVars.OpeningFileFlag = False
     End Sub
 
 

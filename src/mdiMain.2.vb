@@ -112,7 +112,8 @@ Partial Public Class mdiMain
     If (saveFileDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK) Then
       Dim FileName = saveFileDialog.FileName
       ' This expects the editor control to sit at CodeTextBoxItemIndex in the child's Controls.
-      If (Not SaveTextToFile(ActiveMdiChild.Controls(CodeTextBoxItemIndex).Text, saveFileDialog.FileName, "")) Then
+      Dim CodeSaved As Boolean = SaveTextToFile(ActiveMdiChild.Controls(CodeTextBoxItemIndex).Text, saveFileDialog.FileName, "")
+      If (Not CodeSaved) Then
         MsgBox("Failed to save file " & saveFileDialog.FileName)
       End If
 
@@ -123,9 +124,8 @@ Partial Public Class mdiMain
       configFileName = Mid(ActiveMdiChild.Text, 1, InStrRev(ActiveMdiChild.Text, ".")) & "conf"
       If Not SaveTextToFile(configText, configFileName, "") Then
         MsgBox("Failed to save file " & configFileName)
-      Else
-        ' EditedSave is cleared once the config write succeeds. The result of the code write does
-        ' not affect it.
+      ElseIf CodeSaved Then
+        ' EditedSave is cleared once both the code and the config writes succeed.
         EditedSave = False
       End If
 
@@ -144,13 +144,14 @@ Partial Public Class mdiMain
     If ActiveMdiChild.Text.Contains("Code") And Not ActiveMdiChild.Text.Contains("\") Then
       SaveAsToolStripMenuItem_Click(sender, e)
     Else
-      If (Not SaveTextToFile(ActiveMdiChild.Controls(CodeTextBoxItemIndex).Text, ActiveMdiChild.Text, "")) Then
+      Dim CodeSaved As Boolean = SaveTextToFile(ActiveMdiChild.Controls(CodeTextBoxItemIndex).Text, ActiveMdiChild.Text, "")
+      If (Not CodeSaved) Then
         MsgBox("Failed to save file " & ActiveMdiChild.Text)
       End If
       configFileName = Mid(ActiveMdiChild.Text, 1, InStrRev(ActiveMdiChild.Text, ".")) & "conf"
       If Not SaveTextToFile(configText, configFileName, "") Then
         MsgBox("Failed to save file " & configFileName)
-      Else
+      ElseIf CodeSaved Then
         EditedSave = False
       End If
 
@@ -199,6 +200,11 @@ NotExist:
   End Sub
 
 
+  Private Sub mdiMain_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+    ' Each copy of the program removes its own build folder.
+    DeleteTempPathFolder()
+  End Sub
+
   Private Sub MDIParent1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     Dim i As Integer
     dgrid.Columns(0).Width = Panel2.Width
@@ -212,9 +218,10 @@ NotExist:
     ' "851430250". The parts are not padded, so the length varies.
     FIlePrefix = DateTime.Today.Year Mod DateTime.Today.DayOfYear & TimeOfDay.Minute & TimeOfDay.Hour & TimeOfDay.Second & TimeOfDay.Millisecond
 
-    ' The folder name is fixed, so every running copy of the program uses the same build folder.
-    CompilePath = Path.GetTempPath & "{64d555fe6-ayeuur2-vmm3454-6656775-23}"
-    ' Any folder left by an earlier run is removed so each build starts from an empty folder.
+    ' The process ID ends the folder's name, so each running copy of the program has its own.
+    CompilePath = Path.GetTempPath & "{64d555fe6-ayeuur2-vmm3454-6656775-23}" & Process.GetCurrentProcess().Id
+    ' A folder left by an earlier run with the same ID is removed so each build starts from an
+    ' empty folder.
     DeleteTempPathFolder()
 
     If Not Directory.Exists(CompilePath) Then

@@ -373,6 +373,8 @@ Partial Public Class mdiMain
         Catch ex As Exception
             MsgBox("Error Compiling the file" & ex.Message)
         End Try
+        ' make would build the main.c left from before, so the compile stops here.
+        If Not ok Then Exit Sub
 
         ' These relative paths resolve against the process's current directory, not CompilePath.
         If File.Exists("qubot.1") = True And File.Exists("qubot.o") = False Then
@@ -429,12 +431,15 @@ Partial Public Class mdiMain
                 OK2 = OK2.Replace("main.c:", "QuickC - ")
                 Dim pos, lineposition As Integer
                 pos = InStr(OK2, ":")
-                ' The message must begin with "main.c:" so that, after the replace, the line
-                ' number starts at character 9, the space that ends "QuickC - ". For "main.c:12:
-                ' error: x" with an offset of 8, pos is 12, Val(" 12") gives 12, and the row reads
-                ' "QuickC - 4 error: x".
-                lineposition = Val(Mid(OK2, 9, pos - 9))
-                OK2 = Mid(OK2, 1, 9) & (lineposition - mainOffcetErrorLine) & Mid(OK2, pos + 1)
+                ' Only a message that begins with "main.c:" gets the user's line number; one from
+                ' another file, such as "lcd.h:3: error: x", is listed as it is. After the replace
+                ' the line number starts at character 9, the space that ends "QuickC - ". For
+                ' "main.c:12: error: x" with an offset of 8, pos is 12, Val(" 12") gives 12, and the
+                ' row reads "QuickC - 4 error: x".
+                If OK2.StartsWith("QuickC - ") Then
+                    lineposition = Val(Mid(OK2, 9, pos - 9))
+                    OK2 = Mid(OK2, 1, 9) & (lineposition - mainOffcetErrorLine) & Mid(OK2, pos + 1)
+                End If
                 ' i is the index of the row just added. It starts at 0, so rows and messages stay
                 ' in step after the Clear above.
                 dgrid.Rows(i).Cells(0).Value = OK2
@@ -444,8 +449,10 @@ Partial Public Class mdiMain
                 OK2 = OK2.Replace("main.c:", "QuickC - ")
                 Dim pos, lineposition As Integer
                 pos = InStr(OK2, ":")
-                lineposition = Val(Mid(OK2, 9, pos - 9))
-                OK2 = Mid(OK2, 1, 9) & (lineposition - mainOffcetErrorLine) & Mid(OK2, pos + 1)
+                If OK2.StartsWith("QuickC - ") Then
+                    lineposition = Val(Mid(OK2, 9, pos - 9))
+                    OK2 = Mid(OK2, 1, 9) & (lineposition - mainOffcetErrorLine) & Mid(OK2, pos + 1)
+                End If
                 dgrid.Rows(i).Cells(0).Value = OK2
                 i += 1
                 ErrorOrsuccess = False

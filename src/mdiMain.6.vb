@@ -137,9 +137,9 @@ Partial Public Class mdiMain
 
     Private Sub WriteFile(ByVal fileName As String, ByVal content As String)
         Dim X As System.IO.BinaryWriter
-        ' OpenOrCreate does not truncate, so bytes from an older, longer file remain after the new
-        ' content. BinaryWriter writes the string with a length prefix, not as plain text.
-        Dim S As New System.IO.FileStream(fileName, System.IO.FileMode.OpenOrCreate)
+        ' Create truncates an older, longer file. BinaryWriter writes the string with a length
+        ' prefix, not as plain text.
+        Dim S As New System.IO.FileStream(fileName, System.IO.FileMode.Create)
         X = New System.IO.BinaryWriter(S)
         X.Write(content)
         X.Close()
@@ -188,6 +188,7 @@ Partial Public Class mdiMain
                             Optional ByVal ErrInfo As String = "") As Boolean
         Dim bAns As Boolean = False
         Dim objReader As BinaryWriter
+        Dim fs As FileStream = Nothing
         Try
             Dim data As String
             data = strData
@@ -195,7 +196,7 @@ Partial Public Class mdiMain
 
             ' FileMode.CreateNew throws when the file already exists, so an existing file makes
             ' this return False and leaves it untouched.
-            Dim fs As New FileStream(FullPath, FileMode.CreateNew)
+            fs = New FileStream(FullPath, FileMode.CreateNew)
             ' Holds at most 25601 bytes. More fields raise an index error and the function returns
             ' False.
             Dim data2(25600) As Byte
@@ -204,7 +205,8 @@ Partial Public Class mdiMain
             For Each strline In lines
                 ' Each comma field is a byte value offset by 32, so "97,64" gives bytes 65 and 32.
                 ' A field below 32 or above 287 overflows the Byte conversion and the function
-                ' returns False. Empty input is one field of 0, so it fails the same way.
+                ' returns False, leaving the file it created empty. Empty input is one field of 0,
+                ' so it fails the same way.
                 data2(data3) = CType((Val(strline) - 32), Byte)
                 data3 = data3 + 1
             Next
@@ -216,6 +218,7 @@ Partial Public Class mdiMain
             fs.Close()
             bAns = True
         Catch Ex As Exception
+            If fs IsNot Nothing Then fs.Close()
             bAns = False
             ErrInfo = Ex.Message
         End Try
@@ -479,7 +482,7 @@ Partial Public Class mdiMain
                 Case 22
                     rtbUltraSonicH.Text = strline
             End Select
-            rtbAllOFiles.Text = ""
+            rtbAllHFiles.Text = ""
         Next
         ' The make file texts are stored with the same offset of 32 that ConBinDataToFile removes.
         rtbMakeP1.Text = ConBinDataToFile(rtbMakeP1.Text)

@@ -39,11 +39,13 @@ Public Class CompileTests
 
     <Fact>
     Public Sub ErrorsAndWarningsAreListedWithTheUsersLineNumbersAndLeadToTheLine()
-        NewProject("int main(void)" & vbCrLf & "{" & vbCrLf & vbTab & "int x = ""a"";" & vbCrLf & vbTab & "undeclared_x = 5;" & vbCrLf & vbTab & "while(1);" & vbCrLf & "}" & vbCrLf, "LCD", "UART")
+        NewProject("int main(void)" & vbCrLf & "{" & vbCrLf & vbTab & "int x = ""a"";" & vbCrLf & vbTab & "undeclared_x = 5;" & vbCrLf & vbTab & "while(1);" & vbCrLf & "}" & vbCrLf & "int LCD_DISP_ON;" & vbCrLf, "LCD", "UART")
         Ui(Sub() Ide().cmdCompile.PerformClick())
         Dim Rows As List(Of String) = Output()
         Assert.Contains(Rows, Function(r) r.StartsWith("QuickC - 3 warning:"))
         Assert.Contains(Rows, Function(r) r.StartsWith("QuickC - 4 error:") AndAlso r.Contains("undeclared_x"))
+        ' An error that gcc places in a library header is listed as it is.
+        Assert.Contains(Rows, Function(r) r.StartsWith("lcd.h:3: error:"))
         Assert.DoesNotContain(Rows, Function(r) r.StartsWith("Compile Successful"))
         Assert.Contains(Messages, Function(m) m.Contains("There are errors in code"))
         Assert.Equal(0, Ui(Function() BootLoadSize))
@@ -53,6 +55,28 @@ Public Class CompileTests
         CallPrivate(Ide(), "dgrid_CellDoubleClick", Ide().dgrid, New DataGridViewCellEventArgs(0, Row))
         Dim Caret As Integer = Ui(Function() Editor().rtbMain.Caret.Position)
         Assert.Equal(vbTab & "undeclared_x", Ui(Function() Editor().rtbMain.Text.Substring(Caret, 13)))
+    End Sub
+
+    <Fact>
+    Public Sub ASecondCopyOfTheProgramLeavesThisCopysBuildFolderAlone()
+        Dim Marker As String = Path.Combine(Ui(Function() CompilePath), "marker")
+        File.WriteAllText(Marker, "")
+        Dim Folders = Function() Directory.GetDirectories(Path.GetTempPath(), "{64d555fe6*").Length
+        Dim Before As Integer = Folders()
+        Dim Second As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "QuickCIDERhino.exe") & """") With {.UseShellExecute = False})
+        Try
+            Dim Until As DateTime = DateTime.Now.AddSeconds(30)
+            While DateTime.Now < Until AndAlso Folders() = Before AndAlso File.Exists(Marker)
+                Pump(200)
+            End While
+            Assert.True(File.Exists(Marker))
+        Finally
+            Second.Kill()
+            Second.WaitForExit()
+            Dim SecondsFolder As String = Path.GetTempPath() & "{64d555fe6-ayeuur2-vmm3454-6656775-23}" & Second.Id
+            If Directory.Exists(SecondsFolder) Then Directory.Delete(SecondsFolder, True)
+            File.Delete(Marker)
+        End Try
     End Sub
 
     <Fact>

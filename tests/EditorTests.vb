@@ -55,6 +55,26 @@ Public Class EditorTests
         Ui(Sub() Window.Close())
         Assert.Empty(Ui(Function() Ide().MdiChildren))
         Assert.Equal("int main(void){}//x", File.ReadAllText(FileName))
+
+        ' An edit made before the editor first loses focus still counts.
+        CallPrivate(Ide(), "OpenFiles", FileName)
+        Ui(Sub() Editor().rtbMain.AppendText("//y"))
+        CallPrivate(Editor(), "rtbMain_LostFocus", Editor().rtbMain, EventArgs.Empty)
+        Assert.True(Ui(Function() EditedSave))
+        CloseAll()
+
+        ' Yes, then a cancelled Save As window, keeps the new window open.
+        CompileTests.NewProject(Nothing)
+        Ui(Sub() Editor().rtbMain.AppendText("//z"))
+        Answer("Yes")
+        OnDialog(Function(f)
+                     If Not f.GetType().FullName.Contains("CommonDialog") Then Return False
+                     f.Close()
+                     Return True
+                 End Function)
+        Ui(Sub() Editor().Close())
+        Assert.Single(Ui(Function() Ide().MdiChildren))
+        Assert.EndsWith("//z", Ui(Function() Editor().rtbMain.Text))
     End Sub
 
     <Fact>
@@ -179,5 +199,16 @@ Public Class EditorTests
         Ui(Sub() Tree.SelectedNode = Tree.Nodes(1))
         CallPrivate(Ide(), "tree_DoubleClick", Tree, EventArgs.Empty)
         Assert.Equal(1, Ui(Function() Code(Window).Text).Split(New String() {"LED1ON"}, StringSplitOptions.None).Length - 1)
+        ' With the caret at the very end of the text, then on the first line, the snippet goes above
+        ' that line, with no tab.
+        For Each Caret As Integer In {Ui(Function() Code(Window).TextLength), 3}
+            Ui(Sub() Code(Window).Caret.Position = Caret)
+            CallPrivate(Window, "rtbMain_LostFocus", Code(Window), EventArgs.Empty)
+            Ui(Sub() Tree.SelectedNode = Tree.Nodes(1).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "LED2ON();"))
+            CallPrivate(Ide(), "tree_DoubleClick", Tree, EventArgs.Empty)
+        Next
+        Dim Text As String = Ui(Function() Code(Window).Text).Replace(vbCr, "")
+        Assert.StartsWith("LED2ON();" & vbLf & "int main(void)", Text)
+        Assert.EndsWith("x();" & vbLf & "LED2ON();" & vbLf & "}", Text)
     End Sub
 End Class
