@@ -65,10 +65,7 @@ Public Class CompileTests
         Dim Before As Integer = Folders()
         Dim Second As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "QuickCIDERhino.exe") & """") With {.UseShellExecute = False})
         Try
-            Dim Until As DateTime = DateTime.Now.AddSeconds(30)
-            While DateTime.Now < Until AndAlso Folders() = Before AndAlso File.Exists(Marker)
-                Pump(200)
-            End While
+            ProgramTests.WaitFor(Function() Folders() <> Before OrElse Not File.Exists(Marker), 30)
             Assert.True(File.Exists(Marker))
         Finally
             Second.Kill()

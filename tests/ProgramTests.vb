@@ -17,7 +17,7 @@ Public Class ProgramTests
         CloseAll()
     End Sub
 
-    Private Shared Function WaitFor(ByVal condition As Func(Of Boolean), ByVal seconds As Integer) As Boolean
+    Friend Shared Function WaitFor(ByVal condition As Func(Of Boolean), ByVal seconds As Integer) As Boolean
         Dim Until As DateTime = DateTime.Now.AddSeconds(seconds)
         While DateTime.Now < Until
             If condition() Then Return True
