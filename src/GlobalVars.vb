@@ -1,60 +1,149 @@
 Imports System.Windows.Forms
 Imports System.IO.Ports
+
+Imports System.Runtime.InteropServices
 Imports System.Threading.Thread
 
 Partial Module GlobalVars
+    Public CurCol As Integer, CurRow As Integer
+    Public RawData As String
+    Public GrpDecimal As Boolean, GrpBinary As Boolean, GrpOctal As Boolean, GrpHex As Boolean
+    Public ProgState As Integer
+    Public StrinG1 As String, StrinG2 As String, cHr0 As String, cHr1 As String, cHr2 As String, cHr3 As String, cHr4 As String, cHr5 As String, cHr6 As String, cHr7 As String, cHr8 As String, ENc0 As String, ENc1 As String, ENc2 As String, ENc3 As String, ENc4 As String, ENc5 As String, ENc6 As String, ENc7 As String, pArt2 As String, pArt1 As String
     ''' <summary>
-    ''' Reads the text right to left, doubling the bit weight per character, so "101" gives 5. Any
-    ''' digit other than 0 counts as 1, and empty text gives 0.
+    ''' No As clause, so this is Object.
     ''' </summary>
-    Function GetBinDecNum(ByVal Bin As String)
+    Public vCRC_Table
+    Public ctr As Integer
+    Public Filesize As Long
+    Public BootLoadSize As Long
+    Public ConvTemp As Integer
+    Public FileIn As String
+    ''' <summary>
+    ''' Private, so only code inside GlobalVars can use it, unlike the public counters next to it.
+    ''' </summary>
+    Private I As Long
+    Public X As Long, Y As Long, fnum As Long, Z As Long, a As Long
+    Public ByTes() As Byte
+    Public SuperStRing As String
+    Public ConvertedStRing As String
+    Public Str As String
+    Public AdDRess As Integer
+    Public PagEs As Integer
+    ''' <summary>
+    ''' DataS has no As clause and is Object. AddDRess here is a String, separate from the Integer
+    ''' AdDRess above.
+    ''' </summary>
+    Public ByteCount As String, BCInt As Integer, AddDRess As String, AdrDec As Integer, RecordType As Integer, DataS, FilePath As String, ChkSum As String
+    Public ReadBuffer As String
+    Public HexByte() As Byte
+    Public MaxAddress As Long
+    Public CHECKSUM As Long, hexFlag As Boolean
+    Public ChkSum1 As Long
+    Public tempstring As String
+    Public Got As String
+    Public sTrIn As String
+    Public StrFinal As String
+    Public PageSize As Integer
+    Public ConStat As Boolean
+    Public CommPort As Integer
+    Public ErrorCon As Boolean
+    Public ProgramFurthur As Boolean
+    Public SerialPortsAvailable As String
+    Public SetCountFlag As Boolean
+    Public CountData As String
+    Public DeviceMemory As Long
+    ''' <summary>
+    ''' The As clause covers all six names, so each one is Object.
+    ''' </summary>
+    Public Con1, Con2, Con3, Con4, Con5, Con6 As Object
+    Public sendcounteR1 As Integer
+    Public DelayOver As Boolean
+    Public tm1Flag As Boolean
+    Public ResetFlag As Boolean
+    Public EraseFlag As Boolean
+    Public CompilePath As String
+    Public MkIncCFiles As String
+    Public RichChar As Long
+    Public RichLine As Long
+    Public RichColumn As Long
+    Public TabsinFront As String
+    Public NewAdd As String
+    Public mainOffcetErrorLine As UInteger
 
-        Dim Chr As Integer
-        Dim Digit As Integer
-        Dim R As Long
+    Public ErrorOrsuccess As Boolean
+    Public Mainhex() As Byte
+    Public RandNumber() As Byte
+    Public DelayRunning As Boolean
+    Public ProgMode As Boolean
+    Public UpdateDone As Boolean
+    Public EventMsg As String
+    Public ErrLineNo As UInteger
+    Public EditedSave As Boolean
+    Public OpeningFileFlag As Boolean
+    Public SampleCodesPath As String
+    Public ProblemEvent As Boolean
+    Public ChildForm As frmMain
+    Public NewAdded As Boolean
+    ''' <summary>
+    ''' Created once, when the module is first used, and shared by every caller.
+    ''' </summary>
+    Public ExmplsMenu As New ToolStripMenuItem(String.Format("Examples"))
 
-        Chr = Len(Bin)
+    Public Sub NewEvent(ByVal Message As String)
 
-        R = 0
+    End Sub
 
-        Dim D As Integer
-        For D = 1 To Len(Bin)
-            Digit = Val(Mid(Bin, Chr, 1))
-            Chr = Chr - 1
-            If Digit <> "0" Then
-                R = R + 2 ^ (D - 1)
+    ''' <summary>
+    ''' Scans every Plug and Play entity through WMI and stops at the first one whose text holds the
+    ''' adapter's USB vendor and product IDs. It returns False when nothing matches or no entities
+    ''' come back.
+    ''' </summary>
+    Public Function IsPL2303Available() As Boolean
+        Dim WmiSearc As New System.Management.ManagementObjectSearcher("Select * from Win32_PnPEntity")
+        Dim EnumItems As System.Management.ManagementObjectCollection = WmiSearc.Get()
+        Dim EnumItem As System.Management.ManagementObject
+        Dim status As Boolean
+        For Each EnumItem In EnumItems
+            If EnumItem.ToString.Contains("VID_067B&PID_2303") Then
+                status = True
+                Exit For
+            Else
+                status = False
             End If
-        Next D
-
-        Return R
-
+        Next
+        If status = True Then
+            Return True
+        Else
+            Return False
+        End If
     End Function
 
     ''' <summary>
-    ''' Bits are collected lowest first and then reversed: 6 builds "011" and returns "110". Zero
-    ''' and negative values return "0".
+    ''' The COM port number of the adapter, found as IsPL2303Available finds it, taken from the
+    ''' "(COMn)" in its name; "" when there is none.
     ''' </summary>
-    Function GetDecBinStr(ByVal xDecimal As Double) As String
-        Dim Temp As String
-        Dim bit As Integer
-        bit = xDecimal Mod 2
-        Temp = ""
-
-        While CLng(xDecimal) \ 2 > 0
-            Temp = Temp & bit
-            xDecimal = CLng(xDecimal) \ 2
-            bit = xDecimal Mod 2
-        End While
-        If bit > 0 Then
-            Temp = Temp & bit
-        End If
-
-        If Temp = "" Then
-            Temp = "0"
-
-        End If
-
-        GetDecBinStr = StrReverse(Temp)
-
+    Public Function GetPl2303Ports() As String
+        Dim WmiSearc As New System.Management.ManagementObjectSearcher("Select * from Win32_PnPEntity")
+        For Each EnumItem As System.Management.ManagementObject In WmiSearc.Get()
+            If EnumItem.ToString.Contains("VID_067B&PID_2303") Then
+                Dim PortName As String = CStr(EnumItem("Name"))
+                Dim PortStart As Integer = PortName.LastIndexOf("(COM")
+                If PortStart >= 0 Then Return PortName.Substring(PortStart + 4).TrimEnd(")"c)
+            End If
+        Next
+        Return ""
     End Function
+
+    ''' <summary>
+    ''' Only stores the text in EventMsg and raises no event, so a second call replaces a message
+    ''' not yet read.
+    ''' </summary>
+    Public Sub RaiseEventInMain(ByVal EventMessage As String)
+
+        EventMsg = EventMessage
+
+
+    End Sub
+
 End Module
