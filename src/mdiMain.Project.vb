@@ -200,11 +200,6 @@ NotExist:
   End Sub
 
 
-  Private Sub mdiMain_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-    ' Each copy of the program removes its own build folder.
-    DeleteTempPathFolder()
-  End Sub
-
   Private Sub MDIParent1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     Dim i As Integer
     dgrid.Columns(0).Width = Panel2.Width
