@@ -9,7 +9,7 @@ Partial Module GlobalVars
     Public RawData As String
     Public GrpDecimal As Boolean, GrpBinary As Boolean, GrpOctal As Boolean, GrpHex As Boolean
     Public ProgState As Integer
-    Public StrinG1 As String, StrinG2 As String, cHr0 As String, cHr1 As String, cHr2 As String, cHr3 As String, cHr4 As String, cHr5 As String, cHr6 As String, cHr7 As String, cHr8 As String, ENc0 As String, ENc1 As String, ENc2 As String, ENc3 As String, ENc4 As String, ENc5 As String, ENc6 As String, ENc7 As String, pArt2 As String, pArt1 As String
+    Public DataBits As String, KeyBits As String, DataBit0 As String, DataBit1 As String, DataBit2 As String, DataBit3 As String, DataBit4 As String, DataBit5 As String, DataBit6 As String, DataBit7 As String, DataBit8 As String, KeyBit0 As String, KeyBit1 As String, KeyBit2 As String, KeyBit3 As String, KeyBit4 As String, KeyBit5 As String, KeyBit6 As String, KeyBit7 As String, Part2 As String, Part1 As String
     ''' <summary>
     ''' No As clause, so this is Object.
     ''' </summary>
@@ -24,17 +24,17 @@ Partial Module GlobalVars
     ''' </summary>
     Private I As Long
     Public X As Long, Y As Long, fnum As Long, Z As Long, a As Long
-    Public ByTes() As Byte
-    Public SuperStRing As String
-    Public ConvertedStRing As String
+    Public Bytes() As Byte
+    Public SuperString As String
+    Public ConvertedString As String
     Public Str As String
-    Public AdDRess As Integer
-    Public PagEs As Integer
+    Public Address As Integer
+    Public Pages As Integer
     ''' <summary>
-    ''' DataS has no As clause and is Object. AddDRess here is a String, separate from the Integer
-    ''' AdDRess above.
+    ''' DataS has no As clause and is Object. AddressText here is a String, separate from the
+    ''' Integer Address above.
     ''' </summary>
-    Public ByteCount As String, BCInt As Integer, AddDRess As String, AdrDec As Integer, RecordType As Integer, DataS, FilePath As String, ChkSum As String
+    Public ByteCount As String, BCInt As Integer, AddressText As String, AdrDec As Integer, RecordType As Integer, DataS, FilePath As String, ChkSum As String
     Public ReadBuffer As String
     Public HexByte() As Byte
     Public MaxAddress As Long
@@ -42,7 +42,7 @@ Partial Module GlobalVars
     Public ChkSum1 As Long
     Public tempstring As String
     Public Got As String
-    Public sTrIn As String
+    Public StrIn As String
     Public StrFinal As String
     Public PageSize As Integer
     Public ConStat As Boolean
@@ -57,7 +57,7 @@ Partial Module GlobalVars
     ''' The As clause covers all six names, so each one is Object.
     ''' </summary>
     Public Con1, Con2, Con3, Con4, Con5, Con6 As Object
-    Public sendcounteR1 As Integer
+    Public SendCounter As Integer
     Public DelayOver As Boolean
     Public tm1Flag As Boolean
     Public ResetFlag As Boolean

@@ -37,7 +37,7 @@ Partial Class frmMain
         Me.tslblFind = New System.Windows.Forms.ToolStripLabel()
         Me.tbtnFind = New System.Windows.Forms.ToolStripButton()
         Me.tbtxtFind = New System.Windows.Forms.ToolStripTextBox()
-        Me.tbrnFindPrevious = New System.Windows.Forms.ToolStripButton()
+        Me.tbtnFindPrevious = New System.Windows.Forms.ToolStripButton()
         Me.tbtnFindNext = New System.Windows.Forms.ToolStripButton()
         Me.tbtnHighlight = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
@@ -129,7 +129,7 @@ Partial Class frmMain
         '
         'ToolStrip1
         '
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tslblZoom, Me.tbtnZoomIn, Me.tbtnZoom100, Me.tbtnZoomOut, Me.ToolStripSeparator1, Me.tslblFind, Me.tbtnFind, Me.tbtxtFind, Me.tbrnFindPrevious, Me.tbtnFindNext, Me.tbtnHighlight, Me.ToolStripSeparator2, Me.tslblMarkers, Me.tbtnDrpMrk, Me.tbtnCltMkr})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tslblZoom, Me.tbtnZoomIn, Me.tbtnZoom100, Me.tbtnZoomOut, Me.ToolStripSeparator1, Me.tslblFind, Me.tbtnFind, Me.tbtxtFind, Me.tbtnFindPrevious, Me.tbtnFindNext, Me.tbtnHighlight, Me.ToolStripSeparator2, Me.tslblMarkers, Me.tbtnDrpMrk, Me.tbtnCltMkr})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(943, 25)
@@ -198,14 +198,14 @@ Partial Class frmMain
         ' Mono lays the box out from its text's width (none when empty); a minimum size keeps this one.
         Me.tbtxtFind.Control.MinimumSize = Me.tbtxtFind.Size
         '
-        'tbrnFindPrevious
+        'tbtnFindPrevious
         '
-        Me.tbrnFindPrevious.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.tbrnFindPrevious.Image = CType(resources.GetObject("tbrnFindPrevious.Image"), System.Drawing.Image)
-        Me.tbrnFindPrevious.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.tbrnFindPrevious.Name = "tbrnFindPrevious"
-        Me.tbrnFindPrevious.Size = New System.Drawing.Size(23, 22)
-        Me.tbrnFindPrevious.Text = "Find Previous"
+        Me.tbtnFindPrevious.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.tbtnFindPrevious.Image = CType(resources.GetObject("tbtnFindPrevious.Image"), System.Drawing.Image)
+        Me.tbtnFindPrevious.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tbtnFindPrevious.Name = "tbtnFindPrevious"
+        Me.tbtnFindPrevious.Size = New System.Drawing.Size(23, 22)
+        Me.tbtnFindPrevious.Text = "Find Previous"
         '
         'tbtnFindNext
         '
@@ -291,7 +291,7 @@ Partial Class frmMain
     Friend WithEvents tbtnCltMkr As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tbtxtFind As System.Windows.Forms.ToolStripTextBox
-    Friend WithEvents tbrnFindPrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbtnFindPrevious As System.Windows.Forms.ToolStripButton
     Friend WithEvents tbtnFindNext As System.Windows.Forms.ToolStripButton
     Friend WithEvents tbtnHighlight As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator

@@ -185,7 +185,7 @@ Public Class frmMain
         rtbMain.DropMarkers.Collect()
     End Sub
 
-    Private Sub tbrnFindPrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbrnFindPrevious.Click
+    Private Sub tbtnFindPrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbtnFindPrevious.Click
         Dim FoundRange As ScintillaNET.Range = rtbMain.FindReplace.FindPrevious(tbtxtFind.Text)
         If FoundRange IsNot Nothing Then
             FoundRange.Select()

@@ -77,7 +77,7 @@ Partial Public Class mdiMain
         If CM1.PortOpen Then
             txtMsg.Text = "Programming..."
             txtMsg.Refresh()
-            PrG1.Value = 0
+            prgProgram.Value = 0
             ResetFlag = False
             ResetMcu()
             ' Enabled only after ResetMcu returns, which blocks for the reset delay.
@@ -89,15 +89,15 @@ Partial Public Class mdiMain
 
     Public Sub ResetMcu()
         If CM1.PortOpen Then
-            ' DTR is held high for the DelaY(1300) period, then dropped. Nothing happens when the
+            ' DTR is held high for the Delay(1300) period, then dropped. Nothing happens when the
             ' port is closed.
             CM1.DTREnable = True
-            Call DelaY(1300)
+            Call Delay(1300)
             CM1.DTREnable = False
         End If
     End Sub
 
-    Private Sub DelaY(ByVal DelayTime As Integer)
+    Private Sub Delay(ByVal DelayTime As Integer)
         ' Values of 200 or less use a single tick of that length and must be at least 1, since a
         ' Timer interval of 0 is rejected.
         If DelayTime <= 200 Then
@@ -115,15 +115,15 @@ Partial Public Class mdiMain
         Else
             Dim TotalRuns As Integer
             ' The Double quotient is rounded to even when stored, so 250 gives 2 runs and 350
-            ' gives 4. Each run waits one 75 ms tick, so DelaY(1300) makes 13 runs, about 975 ms.
+            ' gives 4. Each run waits one 75 ms tick, so Delay(1300) makes 13 runs, about 975 ms.
             TotalRuns = (DelayTime / 100)
             For i As Integer = 1 To TotalRuns
-                Call DelAy2()
+                Call DelayTick()
             Next i
         End If
     End Sub
 
-    Private Sub DelAy2()
+    Private Sub DelayTick()
         ' Disabling first restarts the countdown when the interval is set again.
         tmrDelay.Enabled = False
         DelayRunning = True

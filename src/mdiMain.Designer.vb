@@ -120,7 +120,7 @@ Partial Class mdiMain
     Friend WithEvents rtbAllOFiles As System.Windows.Forms.RichTextBox
     Friend WithEvents txtDbg As System.Windows.Forms.TextBox
     Friend WithEvents rtbRandomNumbers As System.Windows.Forms.RichTextBox
-    Friend WithEvents PrG1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents prgProgram As System.Windows.Forms.ProgressBar
     Friend WithEvents tmrPortClose As System.Windows.Forms.Timer
     Friend WithEvents toolsProgram As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tmrMsg As System.Windows.Forms.Timer
@@ -151,8 +151,8 @@ Partial Class mdiMain
     Public includeFiles(8) As Integer
     Public configFileName As String
     Public configText As String = ""
-    Private FIleCounter As Long
-    Private FIlePrefix As String
+    Private FileCounter As Long
+    Private FilePrefix As String
     Private CodeTextBoxItemIndex As Byte = 5
     Private CommandTransferTBIndex As Byte = 3
     Dim m_ChildFormNumber As Integer

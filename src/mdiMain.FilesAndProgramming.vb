@@ -99,7 +99,7 @@ Partial Public Class mdiMain
             End If
             ' Polls in steps of 10 until .dep no longer exists before returning.
             Do While (System.IO.Directory.Exists(CompilePath + "\.dep"))
-                DelaY(10)
+                Delay(10)
             Loop
         End If
 
@@ -333,12 +333,12 @@ Partial Public Class mdiMain
         tree.Height = Panel1.Height
         dgrid.Height = Panel2.Height
         dgrid.Width = Panel2.Width
-        PrG1.Top = ToolStrip.Top
-        PrG1.Height = ToolStrip.Height - 1
-        PrG1.Left = MaxWidth
+        prgProgram.Top = ToolStrip.Top
+        prgProgram.Height = ToolStrip.Height - 1
+        prgProgram.Left = MaxWidth
 
         txtMsg.Top = ToolStrip.Top
-        txtMsg.Left = MaxWidth + PrG1.Width + 10
+        txtMsg.Left = MaxWidth + prgProgram.Width + 10
     End Sub
 
     ''' <summary>
@@ -360,10 +360,10 @@ Partial Public Class mdiMain
                     stream.WriteByte(MovesData)
                 Next
                 stream.Close()
-                ' The rename frees the original name for the next build. FIleCounter keeps the new
+                ' The rename frees the original name for the next build. FileCounter keeps the new
                 ' names distinct, and File.Move throws if the target name already exists.
-                System.IO.File.Move(filePath, CompilePath + "\" + FIlePrefix + CStr(FIleCounter))
-                FIleCounter = FIleCounter + 1
+                System.IO.File.Move(filePath, CompilePath + "\" + FilePrefix + CStr(FileCounter))
+                FileCounter = FileCounter + 1
             End If
         End If
     End Function
@@ -516,82 +516,82 @@ ErrExit:
 
     End Sub
     ''' <summary>
-    ''' Sends one byte as two scrambled bytes. StrinG1 holds the data bits and StrinG2 the key bits,
-    ''' each left-padded to 8 digits. StrinG2 is not reset here, so a call that sets only StrinG1
-    ''' reuses the key from the previous call.
+    ''' Sends one byte as two scrambled bytes. DataBits holds the data bits and KeyBits the key
+    ''' bits, each left-padded to 8 digits. KeyBits is not reset here, so a call that sets only
+    ''' DataBits reuses the key from the previous call.
     ''' </summary>
     Sub Encode()
         ' A string longer than 8 digits is not padded, and only its first 8 digits are used below.
-        If StrinG1 = "" Then StrinG1 = "0"
-        If Len(StrinG1) = 1 Then
-            StrinG1 = "0000000" & StrinG1
-        ElseIf Len(StrinG1) = 2 Then
-            StrinG1 = "000000" & StrinG1
-        ElseIf Len(StrinG1) = 3 Then
-            StrinG1 = "00000" & StrinG1
-        ElseIf Len(StrinG1) = 4 Then
-            StrinG1 = "0000" & StrinG1
-        ElseIf Len(StrinG1) = 5 Then
-            StrinG1 = "000" & StrinG1
-        ElseIf Len(StrinG1) = 6 Then
-            StrinG1 = "00" & StrinG1
-        ElseIf Len(StrinG1) = 7 Then
-            StrinG1 = "0" & StrinG1
-        ElseIf Len(StrinG1) = 0 Then
-            StrinG1 = "00000000"
+        If DataBits = "" Then DataBits = "0"
+        If Len(DataBits) = 1 Then
+            DataBits = "0000000" & DataBits
+        ElseIf Len(DataBits) = 2 Then
+            DataBits = "000000" & DataBits
+        ElseIf Len(DataBits) = 3 Then
+            DataBits = "00000" & DataBits
+        ElseIf Len(DataBits) = 4 Then
+            DataBits = "0000" & DataBits
+        ElseIf Len(DataBits) = 5 Then
+            DataBits = "000" & DataBits
+        ElseIf Len(DataBits) = 6 Then
+            DataBits = "00" & DataBits
+        ElseIf Len(DataBits) = 7 Then
+            DataBits = "0" & DataBits
+        ElseIf Len(DataBits) = 0 Then
+            DataBits = "00000000"
         End If
-        cHr7 = Mid(StrinG1, 1, 1)
-        cHr6 = Mid(StrinG1, 2, 1)
-        cHr5 = Mid(StrinG1, 3, 1)
-        cHr4 = Mid(StrinG1, 4, 1)
-        cHr3 = Mid(StrinG1, 5, 1)
-        cHr2 = Mid(StrinG1, 6, 1)
-        cHr1 = Mid(StrinG1, 7, 1)
-        cHr0 = Mid(StrinG1, 8, 1)
+        DataBit7 = Mid(DataBits, 1, 1)
+        DataBit6 = Mid(DataBits, 2, 1)
+        DataBit5 = Mid(DataBits, 3, 1)
+        DataBit4 = Mid(DataBits, 4, 1)
+        DataBit3 = Mid(DataBits, 5, 1)
+        DataBit2 = Mid(DataBits, 6, 1)
+        DataBit1 = Mid(DataBits, 7, 1)
+        DataBit0 = Mid(DataBits, 8, 1)
 
-        If Len(StrinG2) = 1 Then
-            StrinG2 = "0000000" & StrinG2
-        ElseIf Len(StrinG2) = 2 Then
-            StrinG2 = "000000" & StrinG2
-        ElseIf Len(StrinG2) = 3 Then
-            StrinG2 = "00000" & StrinG2
-        ElseIf Len(StrinG2) = 4 Then
-            StrinG2 = "0000" & StrinG2
-        ElseIf Len(StrinG2) = 5 Then
-            StrinG2 = "000" & StrinG2
-        ElseIf Len(StrinG2) = 6 Then
-            StrinG2 = "00" & StrinG2
-        ElseIf Len(StrinG2) = 7 Then
-            StrinG2 = "0" & StrinG2
-        ElseIf Len(StrinG2) = 0 Then
-            StrinG2 = "00000000"
+        If Len(KeyBits) = 1 Then
+            KeyBits = "0000000" & KeyBits
+        ElseIf Len(KeyBits) = 2 Then
+            KeyBits = "000000" & KeyBits
+        ElseIf Len(KeyBits) = 3 Then
+            KeyBits = "00000" & KeyBits
+        ElseIf Len(KeyBits) = 4 Then
+            KeyBits = "0000" & KeyBits
+        ElseIf Len(KeyBits) = 5 Then
+            KeyBits = "000" & KeyBits
+        ElseIf Len(KeyBits) = 6 Then
+            KeyBits = "00" & KeyBits
+        ElseIf Len(KeyBits) = 7 Then
+            KeyBits = "0" & KeyBits
+        ElseIf Len(KeyBits) = 0 Then
+            KeyBits = "00000000"
         End If
-        ENc7 = Mid(StrinG2, 1, 1)
-        ENc6 = Mid(StrinG2, 2, 1)
-        ENc5 = Mid(StrinG2, 3, 1)
-        ENc4 = Mid(StrinG2, 4, 1)
-        ENc3 = Mid(StrinG2, 5, 1)
-        ENc2 = Mid(StrinG2, 6, 1)
-        ENc1 = Mid(StrinG2, 7, 1)
-        ENc0 = Mid(StrinG2, 8, 1)
+        KeyBit7 = Mid(KeyBits, 1, 1)
+        KeyBit6 = Mid(KeyBits, 2, 1)
+        KeyBit5 = Mid(KeyBits, 3, 1)
+        KeyBit4 = Mid(KeyBits, 4, 1)
+        KeyBit3 = Mid(KeyBits, 5, 1)
+        KeyBit2 = Mid(KeyBits, 6, 1)
+        KeyBit1 = Mid(KeyBits, 7, 1)
+        KeyBit0 = Mid(KeyBits, 8, 1)
 
         ' Each output byte carries four data bits and four key bits in fixed positions. The
-        ' receiver must use the same positions, so this line and the pArt2 line must change
+        ' receiver must use the same positions, so this line and the Part2 line must change
         ' together.
-        StrinG1 = cHr7 & ENc5 & cHr1 & cHr4 & ENc0 & ENc7 & ENc2 & cHr2
-        pArt1 = Chr(GetBinDecNum(Val(StrinG1)))
+        DataBits = DataBit7 & KeyBit5 & DataBit1 & DataBit4 & KeyBit0 & KeyBit7 & KeyBit2 & DataBit2
+        Part1 = Chr(GetBinDecNum(Val(DataBits)))
 
-        StrinG1 = cHr0 & ENc6 & ENc4 & cHr3 & ENc1 & ENc3 & cHr6 & cHr5
-        pArt2 = Chr(GetBinDecNum(Val(StrinG1)))
+        DataBits = DataBit0 & KeyBit6 & KeyBit4 & DataBit3 & KeyBit1 & KeyBit3 & DataBit6 & DataBit5
+        Part2 = Chr(GetBinDecNum(Val(DataBits)))
         If CM1.PortOpen Then
-            CM1.Output = pArt1
-            CM1.Output = pArt2
+            CM1.Output = Part1
+            CM1.Output = Part2
         End If
 
         ' This is the class-level ctr. ProgramMCU declares its own local ctr, so this increment
         ' does not affect the page loop there.
         ctr = ctr + 2
-        sendcounteR1 = sendcounteR1 + 1
+        SendCounter = SendCounter + 1
 
     End Sub
     Sub ProgramMCU()
@@ -610,11 +610,11 @@ ErrExit:
 
         Dim ctr As Long
         Dim ctr2 As Long
-        Dim slicE As Long
+        Dim ByteNumber As Long
         ' The page count rounds up: 300 bytes give 2 full pages plus 44 bytes, so 3 pages.
-        PagEs = Int(BootLoadSize / 128)
+        Pages = Int(BootLoadSize / 128)
         If (BootLoadSize Mod 128) > 0 Then
-            PagEs = PagEs + 1
+            Pages = Pages + 1
         End If
         txtMsg.Text = "Programming..."
         Dim cc As Double
@@ -623,31 +623,31 @@ ErrExit:
 
         cv = cc
         txtMsg.Refresh()
-        PrG1.Minimum = 0
-        PrG1.Maximum = PagEs
+        prgProgram.Minimum = 0
+        prgProgram.Maximum = Pages
         ChkSum1 = 0
-        For ctr = 1 To PagEs
+        For ctr = 1 To Pages
             ' Each page starts with a zero byte and then the 0-based page index. Both are encoded
-            ' with whatever key StrinG2 still holds.
-            StrinG1 = "00000000"
+            ' with whatever key KeyBits still holds.
+            DataBits = "00000000"
             Encode()
-            StrinG1 = GetDecBinStr(ctr - 1)
+            DataBits = GetDecBinStr(ctr - 1)
             Encode()
             For ctr2 = 1 To 128
-                slicE = ((ctr - 1) * 128) + ctr2
+                ByteNumber = ((ctr - 1) * 128) + ctr2
                 ' Bytes past BootLoadSize pad the last page with zeros, so every page sent is 128
                 ' bytes long.
-                If slicE <= BootLoadSize Then
-                    StrinG1 = GetDecBinStr(Mainhex(slicE - 1))
+                If ByteNumber <= BootLoadSize Then
+                    DataBits = GetDecBinStr(Mainhex(ByteNumber - 1))
                 Else
-                    StrinG1 = "0"
+                    DataBits = "0"
                 End If
-                ' The key index is slicE, one ahead of the data index, and it runs up to PagEs *
-                ' 128. RandNumber must therefore hold more entries than that.
-                StrinG2 = GetDecBinStr(RandNumber(slicE))
+                ' The key index is ByteNumber, one ahead of the data index, and it runs up to
+                ' Pages * 128. RandNumber must therefore hold more entries than that.
+                KeyBits = GetDecBinStr(RandNumber(ByteNumber))
                 ' The checksum covers only the 128 data bytes of the page, not the header. For
                 ' example, bytes 200 and 100 give 300, which is sent as 44 after Mod 256.
-                ChkSum1 = ChkSum1 + GetBinDecNum(StrinG1)
+                ChkSum1 = ChkSum1 + GetBinDecNum(DataBits)
                 Encode()
                 ' This is checked after every byte, so setting ProgState to 0 stops the transfer
                 ' mid-page.
@@ -659,21 +659,21 @@ ErrExit:
                     Return
                 End If
             Next
-            PrG1.Value = ctr - 1
+            prgProgram.Value = ctr - 1
             ' After page 1 of 3 this shows 33%.
-            txtMsg.Text = "Programming " & CUInt(ctr * 100 / PagEs) & "%"
+            txtMsg.Text = "Programming " & CUInt(ctr * 100 / Pages) & "%"
             txtMsg.Refresh()
 
-            StrinG1 = GetDecBinStr(ChkSum1 Mod 256)
+            DataBits = GetDecBinStr(ChkSum1 Mod 256)
             Encode()
             ' Pauses after every page for a time scaled from Callibrate_Clock. cv holds cc rounded
             ' to an integer.
-            DelaY(cv)
+            Delay(cv)
             ChkSum1 = 0
         Next
 
-        ' After the loop ctr is PagEs + 1, so this sets the bar to its Maximum.
-        PrG1.Value = ctr - 1
+        ' After the loop ctr is Pages + 1, so this sets the bar to its Maximum.
+        prgProgram.Value = ctr - 1
         ResetFlag = True
         ResetMcu()
         txtMsg.Text = "Program Complete"
@@ -695,7 +695,7 @@ ErrExit:
         ' The bar is reset only after a completed upload. After an error it stays where the
         ' transfer stopped.
         If txtMsg.Text = "Program Complete" Then
-            PrG1.Value = 0
+            prgProgram.Value = 0
         End If
         txtMsg.Text = ""
         txtMsg.Refresh()

@@ -123,7 +123,7 @@ Partial Class mdiMain
         Me.rtbAllOFiles = New System.Windows.Forms.RichTextBox
         Me.txtDbg = New System.Windows.Forms.TextBox
         Me.rtbRandomNumbers = New System.Windows.Forms.RichTextBox
-        Me.PrG1 = New System.Windows.Forms.ProgressBar
+        Me.prgProgram = New System.Windows.Forms.ProgressBar
         Me.tmrPortClose = New System.Windows.Forms.Timer(Me.components)
         Me.tmrMsg = New System.Windows.Forms.Timer(Me.components)
         Me.tmrRhinoDetect = New System.Windows.Forms.Timer(Me.components)
@@ -1185,12 +1185,12 @@ Partial Class mdiMain
         Me.rtbRandomNumbers.Text = resources.GetString("rtbRandomNumbers.Text")
         Me.rtbRandomNumbers.Visible = False
         '
-        'PrG1
+        'prgProgram
         '
-        Me.PrG1.Location = New System.Drawing.Point(297, 24)
-        Me.PrG1.Name = "PrG1"
-        Me.PrG1.Size = New System.Drawing.Size(245, 24)
-        Me.PrG1.TabIndex = 88
+        Me.prgProgram.Location = New System.Drawing.Point(297, 24)
+        Me.prgProgram.Name = "prgProgram"
+        Me.prgProgram.Size = New System.Drawing.Size(245, 24)
+        Me.prgProgram.TabIndex = 88
         '
         'tmrPortClose
         '
@@ -1291,7 +1291,7 @@ Partial Class mdiMain
         Me.Controls.Add(Me.GroupBox4)
         Me.Controls.Add(Me.txtMsg)
         Me.Controls.Add(Me.rtbAllHFiles)
-        Me.Controls.Add(Me.PrG1)
+        Me.Controls.Add(Me.prgProgram)
         Me.Controls.Add(Me.rtbRandomNumbers)
         Me.Controls.Add(Me.txtDbg)
         Me.Controls.Add(Me.rtbAllOFiles)

@@ -194,7 +194,7 @@ Partial Public Class mdiMain
     ' Directory.Delete can return before the folder is actually gone, so this waits until it
     ' disappears.
     While (Directory.Exists(CompilePath))
-        Call DelaY(10)
+        Call Delay(10)
     End While
 NotExist:
   End Sub
@@ -211,7 +211,7 @@ NotExist:
     ' Mod binds tighter than &, so Year Mod DayOfYear is worked out first and the time parts are
     ' appended as text. For Mod = 8, minute 5, hour 14, second 30 and ms 250 the result is
     ' "851430250". The parts are not padded, so the length varies.
-    FIlePrefix = DateTime.Today.Year Mod DateTime.Today.DayOfYear & TimeOfDay.Minute & TimeOfDay.Hour & TimeOfDay.Second & TimeOfDay.Millisecond
+    FilePrefix = DateTime.Today.Year Mod DateTime.Today.DayOfYear & TimeOfDay.Minute & TimeOfDay.Hour & TimeOfDay.Second & TimeOfDay.Millisecond
 
     ' The process ID ends the folder's name, so each running copy of the program has its own.
     CompilePath = Path.GetTempPath & "{64d555fe6-ayeuur2-vmm3454-6656775-23}" & Process.GetCurrentProcess().Id

@@ -126,7 +126,7 @@ Public Class EditorTests
         Ui(Sub() Window.tbtnFindNext.PerformClick())
         Assert.Equal(20, Ui(Function() Editor.SelectionStart))
         Assert.Equal(4, Ui(Function() Editor.SelectionLength))
-        Ui(Sub() Window.tbrnFindPrevious.PerformClick())
+        Ui(Sub() Window.tbtnFindPrevious.PerformClick())
         Assert.Equal(0, Ui(Function() Editor.SelectionStart))
         Ui(Sub() Window.tbtxtFind.Text = "")
         Assert.NotEqual(Color.Red.ToArgb(), BackAt(20))

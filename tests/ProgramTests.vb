@@ -38,11 +38,11 @@ Public Class ProgramTests
             Ui(Sub() Ide().CompileToolStripMenuItem.PerformClick())
             Dim Pages As Integer = Ui(Function() (Mainhex.Length + 127) \ 128)
             Assert.True(WaitFor(Function() Ui(Function() Ide().txtMsg.Text) = "Program Complete", 30))
-            Assert.Equal(Pages, Ui(Function() Ide().PrG1.Value))
+            Assert.Equal(Pages, Ui(Function() Ide().prgProgram.Value))
             Assert.True(WaitFor(Function() Not Ui(Function() Ide().CM1.PortOpen), 3))
             Assert.Equal(CLng(Pages * (2 + 128 + 1) * 2), New FileInfo(Record).Length)
             ' The message and the bar clear after tmrMsg's interval.
-            Assert.True(WaitFor(Function() Ui(Function() Ide().txtMsg.Text) = "" AndAlso Ui(Function() Ide().PrG1.Value) = 0, 8))
+            Assert.True(WaitFor(Function() Ui(Function() Ide().txtMsg.Text) = "" AndAlso Ui(Function() Ide().prgProgram.Value) = 0, 8))
         Finally
             Board.Kill()
             File.Delete(Record)
@@ -87,8 +87,8 @@ Public Class ProgramTests
                    Mainhex = New Byte(Size - 1) {}
                    Ide().ProgramMCU()
                End Sub)
-            Assert.Equal(If(Size = 256, 2, 3), Ui(Function() PagEs))
-            Assert.Equal(PagEs, Ui(Function() Ide().PrG1.Maximum))
+            Assert.Equal(If(Size = 256, 2, 3), Ui(Function() Pages))
+            Assert.Equal(Pages, Ui(Function() Ide().prgProgram.Maximum))
         Next
     End Sub
 
@@ -116,18 +116,18 @@ Public Class ProgramTests
     <Fact>
     Public Sub EncodeSpreadsDataAndKeyBitsOverTwoBytes()
         Dim Sent As String = Ui(Function()
-                                    StrinG1 = "10000001"
-                                    StrinG2 = "0"
+                                    DataBits = "10000001"
+                                    KeyBits = "0"
                                     Ide().Encode()
-                                    Return pArt1 & pArt2
+                                    Return Part1 & Part2
                                 End Function)
         ' Data bit 7 leads the first byte and data bit 0 the second, bit 1 is the first byte's third.
         Assert.Equal({&H80, &H80}, Sent.Select(Function(c) Asc(c)).ToArray())
         Sent = Ui(Function()
-                      StrinG1 = "0"
-                      StrinG2 = "10000001"
+                      DataBits = "0"
+                      KeyBits = "10000001"
                       Ide().Encode()
-                      Return pArt1 & pArt2
+                      Return Part1 & Part2
                   End Function)
         Assert.Equal({&HC, &H0}, Sent.Select(Function(c) Asc(c)).ToArray())
     End Sub
