@@ -100,8 +100,8 @@ Partial Module GlobalVars
     ''' come back.
     ''' </summary>
     Public Function IsPL2303Available() As Boolean
-        Dim WmiSearc As New System.Management.ManagementObjectSearcher("Select * from Win32_PnPEntity")
-        Dim EnumItems As System.Management.ManagementObjectCollection = WmiSearc.Get()
+        Dim WmiSearcher As New System.Management.ManagementObjectSearcher("Select * from Win32_PnPEntity")
+        Dim EnumItems As System.Management.ManagementObjectCollection = WmiSearcher.Get()
         Dim EnumItem As System.Management.ManagementObject
         Dim status As Boolean
         For Each EnumItem In EnumItems
@@ -123,9 +123,9 @@ Partial Module GlobalVars
     ''' The COM port number of the adapter, found as IsPL2303Available finds it, taken from the
     ''' "(COMn)" in its name; "" when there is none.
     ''' </summary>
-    Public Function GetPl2303Ports() As String
-        Dim WmiSearc As New System.Management.ManagementObjectSearcher("Select * from Win32_PnPEntity")
-        For Each EnumItem As System.Management.ManagementObject In WmiSearc.Get()
+    Public Function GetPl2303Port() As String
+        Dim WmiSearcher As New System.Management.ManagementObjectSearcher("Select * from Win32_PnPEntity")
+        For Each EnumItem As System.Management.ManagementObject In WmiSearcher.Get()
             If EnumItem.ToString.Contains("VID_067B&PID_2303") Then
                 Dim PortName As String = CStr(EnumItem("Name"))
                 Dim PortStart As Integer = PortName.LastIndexOf("(COM")

@@ -57,7 +57,7 @@ Partial Public Class mdiMain
             Exit Sub
         End If
 
-        Dim DevicePort As String = GetPl2303Ports()
+        Dim DevicePort As String = GetPl2303Port()
 
         ' Zero means no successful compile has set a size yet.
         If BootLoadSize < 1 Then
@@ -396,14 +396,14 @@ Partial Public Class mdiMain
         Psi.CreateNoWindow = True
         Psi.WindowStyle = ProcessWindowStyle.Hidden
         Psi.WorkingDirectory = CompilePath
-        Dim Me_Process As New System.Diagnostics.Process
-        Me_Process.StartInfo = Psi
-        Me_Process.Start()
+        Dim BuildProcess As New System.Diagnostics.Process
+        BuildProcess.StartInfo = Psi
+        BuildProcess.Start()
         Dim Final_Result As String
         Final_Result = ""
         ' Blocks the UI thread until the batch file and make finish.
-        Me_Process.WaitForExit()
-        Me_Process.Close()
+        BuildProcess.WaitForExit()
+        BuildProcess.Close()
         ' Waits until output.txt exists and checkBuildFailOrSuccess returns True. Any exception,
         ' for example while the file is still being written, is swallowed and the check repeats.
         While (1)
@@ -422,41 +422,41 @@ Partial Public Class mdiMain
         dgrid.Rows.Clear()
         Dim CompilerLines As Integer
         For CompilerLines = 0 To UBound(arrText)
-            Dim OK2 As String
-            OK2 = arrText(CompilerLines)
+            Dim OutputLine As String
+            OutputLine = arrText(CompilerLines)
             ' A line containing both words is listed as a warning, since "warning" is tested
             ' first.
-            If OK2.Contains("warning") = True Then
+            If OutputLine.Contains("warning") = True Then
                 dgrid.Rows.Add()
-                OK2 = OK2.Replace("main.c:", "QuickC - ")
+                OutputLine = OutputLine.Replace("main.c:", "QuickC - ")
                 Dim pos, lineposition As Integer
-                pos = InStr(OK2, ":")
+                pos = InStr(OutputLine, ":")
                 ' Only a message that begins with "main.c:" gets the user's line number; one from
                 ' another file, such as "lcd.h:3: error: x", is listed as it is. After the replace
                 ' the line number starts at character 9, the space that ends "QuickC - ". For
                 ' "main.c:12: error: x" with an offset of 8, pos is 12, Val(" 12") gives 12, and the
                 ' row reads "QuickC - 4 error: x".
-                If OK2.StartsWith("QuickC - ") Then
-                    lineposition = Val(Mid(OK2, 9, pos - 9))
-                    OK2 = Mid(OK2, 1, 9) & (lineposition - mainOffcetErrorLine) & Mid(OK2, pos + 1)
+                If OutputLine.StartsWith("QuickC - ") Then
+                    lineposition = Val(Mid(OutputLine, 9, pos - 9))
+                    OutputLine = Mid(OutputLine, 1, 9) & (lineposition - mainOffcetErrorLine) & Mid(OutputLine, pos + 1)
                 End If
                 ' i is the index of the row just added. It starts at 0, so rows and messages stay
                 ' in step after the Clear above.
-                dgrid.Rows(i).Cells(0).Value = OK2
+                dgrid.Rows(i).Cells(0).Value = OutputLine
                 i += 1
-            ElseIf OK2.Contains("error") Then
+            ElseIf OutputLine.Contains("error") Then
                 dgrid.Rows.Add()
-                OK2 = OK2.Replace("main.c:", "QuickC - ")
+                OutputLine = OutputLine.Replace("main.c:", "QuickC - ")
                 Dim pos, lineposition As Integer
-                pos = InStr(OK2, ":")
-                If OK2.StartsWith("QuickC - ") Then
-                    lineposition = Val(Mid(OK2, 9, pos - 9))
-                    OK2 = Mid(OK2, 1, 9) & (lineposition - mainOffcetErrorLine) & Mid(OK2, pos + 1)
+                pos = InStr(OutputLine, ":")
+                If OutputLine.StartsWith("QuickC - ") Then
+                    lineposition = Val(Mid(OutputLine, 9, pos - 9))
+                    OutputLine = Mid(OutputLine, 1, 9) & (lineposition - mainOffcetErrorLine) & Mid(OutputLine, pos + 1)
                 End If
-                dgrid.Rows(i).Cells(0).Value = OK2
+                dgrid.Rows(i).Cells(0).Value = OutputLine
                 i += 1
                 ErrorOrsuccess = False
-            ElseIf OK2.Contains("Error") Then
+            ElseIf OutputLine.Contains("Error") Then
                 ErrorOrsuccess = False
             End If
         Next CompilerLines

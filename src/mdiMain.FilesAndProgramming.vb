@@ -168,12 +168,12 @@ Partial Public Class mdiMain
                             ByVal FullPath As String, _
                             Optional ByVal ErrInfo As String = "") As Boolean
         Dim bAns As Boolean = False
-        Dim objReader As StreamWriter
+        Dim objWriter As StreamWriter
         Try
             ' StreamWriter replaces any existing file and writes UTF-8.
-            objReader = New StreamWriter(FullPath)
-            objReader.Write(strData)
-            objReader.Close()
+            objWriter = New StreamWriter(FullPath)
+            objWriter.Write(strData)
+            objWriter.Close()
             bAns = True
         Catch Ex As Exception
             bAns = False
@@ -187,7 +187,7 @@ Partial Public Class mdiMain
                             ByVal FullPath As String, _
                             Optional ByVal ErrInfo As String = "") As Boolean
         Dim bAns As Boolean = False
-        Dim objReader As BinaryWriter
+        Dim objWriter As BinaryWriter
         Dim fs As FileStream = Nothing
         Try
             Dim data As String
@@ -199,22 +199,22 @@ Partial Public Class mdiMain
             fs = New FileStream(FullPath, FileMode.CreateNew)
             ' Holds at most 25601 bytes. More fields raise an index error and the function returns
             ' False.
-            Dim data2(25600) As Byte
-            Dim data3 As Integer
-            data3 = 0
+            Dim FileData(25600) As Byte
+            Dim FieldCount As Integer
+            FieldCount = 0
             For Each strline In lines
                 ' Each comma field is a byte value offset by 32, so "97,64" gives bytes 65 and 32.
                 ' A field below 32 or above 287 overflows the Byte conversion and the function
                 ' returns False, leaving the file it created empty. Empty input is one field of 0,
                 ' so it fails the same way.
-                data2(data3) = CType((Val(strline) - 32), Byte)
-                data3 = data3 + 1
+                FileData(FieldCount) = CType((Val(strline) - 32), Byte)
+                FieldCount = FieldCount + 1
             Next
-            ReDim Preserve data2(data3 - 1)
+            ReDim Preserve FileData(FieldCount - 1)
 
-            objReader = New BinaryWriter(fs)
-            objReader.Write(data2)
-            objReader.Close()
+            objWriter = New BinaryWriter(fs)
+            objWriter.Write(FileData)
+            objWriter.Close()
             fs.Close()
             bAns = True
         Catch Ex As Exception

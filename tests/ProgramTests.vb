@@ -95,11 +95,11 @@ Public Class ProgramTests
     <Fact>
     Public Sub GetPl2303PortsGivesTheAdaptersPortNumberOrNothing()
         Environment.SetEnvironmentVariable("QUICKC_PNP", "ACPI\PNP0501\1|Communications Port (COM1);" & Adapter.Replace("COM3", "COM12"))
-        Assert.Equal("12", GetPl2303Ports())
+        Assert.Equal("12", GetPl2303Port())
         CallPrivate(Ide(), "cmdTest_Click", Ide().cmdTest, EventArgs.Empty)
         Assert.Equal("Rhino adapter found", Ui(Function() Ide().txtMsg.Text))
         Environment.SetEnvironmentVariable("QUICKC_PNP", "ACPI\PNP0501\1|Communications Port (COM1)")
-        Assert.Equal("", GetPl2303Ports())
+        Assert.Equal("", GetPl2303Port())
         CallPrivate(Ide(), "cmdTest_Click", Ide().cmdTest, EventArgs.Empty)
         Assert.Equal("No Rhino Detected.", Ui(Function() Ide().txtMsg.Text))
     End Sub
