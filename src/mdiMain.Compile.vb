@@ -183,7 +183,7 @@ Partial Public Class mdiMain
         externGlobalArray = ""
         mainh = ""
 
-        mainh += "#include " & Chr(34) & "main.h" & Chr(34) & vbLf & "#include " & Chr(34) & "init.h" & Chr(34) & vbLf
+        mainh += "#include " & ControlChars.Quote & "main.h" & ControlChars.Quote & vbLf & "#include " & ControlChars.Quote & "init.h" & ControlChars.Quote & vbLf
 
         mainOffcetErrorLine = 2
         SaveBinDataToFile(rtbInitC.Text, CompilePath & "\init.o", "")
@@ -198,16 +198,16 @@ Partial Public Class mdiMain
                 ' files.
                 If fields <> "" And LCase(fields) <> "motor" And LCase(fields) <> "stepper" And LCase(fields) <> "servo" Then
                     If LCase(fields) = "ioa" Then
-                        mainh += "#include " & Chr(34) & "io.h" & Chr(34) & vbLf
+                        mainh += "#include " & ControlChars.Quote & "io.h" & ControlChars.Quote & vbLf
                         mainOffcetErrorLine += 1
                     ElseIf LCase(fields) = "ultrasonicsensor" Then
-                        mainh += "#include " & Chr(34) & "ultrasonic.h" & Chr(34) & vbLf
+                        mainh += "#include " & ControlChars.Quote & "ultrasonic.h" & ControlChars.Quote & vbLf
                         mainOffcetErrorLine += 1
                     ElseIf LCase(fields) = "i2cservo" Then
-                        mainh += "#include " & Chr(34) & "i2c_servo.h" & Chr(34) & vbLf
+                        mainh += "#include " & ControlChars.Quote & "i2c_servo.h" & ControlChars.Quote & vbLf
                         mainOffcetErrorLine += 1
                     ElseIf LCase(fields) = "psx" Then
-                        mainh += "#include " & Chr(34) & "psx.h" & Chr(34) & vbLf & "#include <stdbool.h>" & vbLf
+                        mainh += "#include " & ControlChars.Quote & "psx.h" & ControlChars.Quote & vbLf & "#include <stdbool.h>" & vbLf
                         externGlobalArray += "extern volatile unsigned char LJOYX,LJOYY,RJOYX,RJOYY;" & vbLf & _
                             "extern volatile bool PSX_L1,PSX_R1,PSX_L2,PSX_R2,PSX_SL,PSX_ST,PSX_JL,PSX_JR;" & vbLf & _
                             "extern volatile bool PSX_UP,PSX_DN,PSX_LF,PSX_RG,PSX_A,PSX_O,PSX_X,PSX_D;" & vbLf
@@ -215,14 +215,14 @@ Partial Public Class mdiMain
                         ' lines. Any change to the text above must change this count.
                         mainOffcetErrorLine += 5
                     ElseIf LCase(fields) = "servo1" Or LCase(fields) = "servo2" Or LCase(fields) = "servo3" Or LCase(fields) = "servo4" Then
-                        mainh += "#include " & Chr(34) & LCase(fields) & ".h" & Chr(34) & vbLf
+                        mainh += "#include " & ControlChars.Quote & LCase(fields) & ".h" & ControlChars.Quote & vbLf
                         externGlobalArray += "extern volatile unsigned char SERVOSPEED[TOTALS],SERVOMIN[TOTALS],SERVOMAX[TOTALS];" & vbLf & _
                             "extern volatile int SERVOCURRNET[TOTALS],SERVO[TOTALS];" & vbLf
                         ' Three lines: one include and two extern lines. They are added again for
                         ' each servo module chosen.
                         mainOffcetErrorLine += 3
                     Else
-                        mainh += "#include " & Chr(34) & LCase(fields) & ".h" & Chr(34) & vbLf
+                        mainh += "#include " & ControlChars.Quote & LCase(fields) & ".h" & ControlChars.Quote & vbLf
                         mainOffcetErrorLine += 1
                     End If
                     Dim rtbc As String
@@ -382,9 +382,7 @@ Partial Public Class mdiMain
         End If
 
         Dim fileContents As String
-        fileContents = ""
-
-        fileContents = "cd " & Chr(34) & CompilePath & Chr(34) & Environment.NewLine
+        fileContents = "cd " & ControlChars.Quote & CompilePath & ControlChars.Quote & Environment.NewLine
         ' Only the compiler's standard error goes to output.txt, which is the only file parsed
         ' below.
         fileContents = fileContents & "make all 2> output.txt" & Environment.NewLine
@@ -399,8 +397,6 @@ Partial Public Class mdiMain
         Dim BuildProcess As New System.Diagnostics.Process
         BuildProcess.StartInfo = Psi
         BuildProcess.Start()
-        Dim Final_Result As String
-        Final_Result = ""
         ' Blocks the UI thread until the batch file and make finish.
         BuildProcess.WaitForExit()
         BuildProcess.Close()
@@ -484,10 +480,10 @@ Partial Public Class mdiMain
         End If
         If ErrorOrsuccess Then
             dgrid.Rows.Add()
-            dgrid.Rows.Item(i).Cells(0).Value = "Compile Successful, Total flash size : " & Convert.ToString(Mainhex.Length) & " Bytes"
+            dgrid.Rows.Item(i).Cells(0).Value = "Compile Successful, Total flash size : " & Mainhex.Length & " Bytes"
             txtMsg.Text = "Compile Successful - " & Mainhex.Length & " Bytes"
             txtMsg.Refresh()
-            BootLoadSize = Val(Mainhex.Length)
+            BootLoadSize = Mainhex.Length
             ' When toolsProgram is checked, a successful compile starts programming at once.
             If toolsProgram.Checked Then
                 cmdProgram_Click(Nothing, Nothing)

@@ -26,8 +26,7 @@ Partial Public Class mdiMain
         Else
             Dim Ans As Byte
             Ans = MsgBox("Close currently open file first or open new window to open example project." & ControlChars.NewLine & ControlChars.NewLine & "Do you want to open new window?", MsgBoxStyle.YesNo)
-            ' 6 is the Yes result of MsgBox.
-            If Ans = 6 Then
+            If Ans = MsgBoxResult.Yes Then
                 ' This starts a new instance of the program without opening the example.
                 Shell(Application.ExecutablePath, AppWinStyle.MaximizedFocus)
             End If
@@ -84,7 +83,7 @@ Partial Public Class mdiMain
     Private Function Callibrate_Clock() As Double
         Dim Tot As Long = 0 'Total time to do operation
         Dim t As Integer
-        Dim CurTime As String
+        Dim CurTime As Long
         For t = 1 To 20
             ' This counts milliseconds within the current hour only.
             Dim Clock As Long = (Date.Now.Minute * 60 * 1000) + (Date.Now.Second * 1000) + Date.Now.Millisecond
@@ -94,8 +93,7 @@ Partial Public Class mdiMain
         Next
         ' This is requested time over measured time. Twenty 25 ms delays totalling 600 ms give 1 /
         ' (600 / 20 / 25) = 1 / 1.2 ≈ 0.833.
-        Dim Pulser As Double = 1 / (Tot / 20 / 25)
-        Return Pulser
+        Return 1 / (Tot / 20 / 25)
     End Function
 
     Private Sub tree_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tree.MouseMove

@@ -190,9 +190,7 @@ Partial Public Class mdiMain
         Dim objWriter As BinaryWriter
         Dim fs As FileStream = Nothing
         Try
-            Dim data As String
-            data = strData
-            Dim lines() As String = data.Split(",")
+            Dim lines() As String = strData.Split(",")
 
             ' FileMode.CreateNew throws when the file already exists, so an existing file makes
             ' this return False and leaves it untouched.
@@ -228,19 +226,14 @@ Partial Public Class mdiMain
 
     Public Function ConBinDataToFile(ByVal strData As String, _
                             Optional ByVal ErrInfo As String = "") As String
-        Dim data As String
         Dim output As String
-        Dim i As Integer
         output = ""
         Try
-            data = strData
-            Dim lines() As String = data.Split(",")
-            i = 0
+            Dim lines() As String = strData.Split(",")
             For Each strline In lines
                 ' Uses the same offset of 32 as SaveBinDataToFile. On an error, the characters
                 ' converted so far are returned.
                 output = output + Chr(Val(strline) - 32)
-                i = i + 1
             Next
         Catch Ex As Exception
             ErrInfo = Ex.Message
@@ -506,9 +499,7 @@ Partial Public Class mdiMain
 ErrExit:
     End Sub
     Sub Main_Events()
-        Dim [EvenT] As String
-        [EvenT] = EventMsg
-        If [EvenT] = "Program" Then
+        If EventMsg = "Program" Then
             ' Cleared before programming so the same event cannot start ProgramMCU twice.
             EventMsg = ""
             ProgramMCU()
@@ -704,8 +695,8 @@ ErrExit:
 
     Private Sub tmrRhinoDetect_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrRhinoDetect.Tick
         tmrRhinoDetect.Enabled = False
-        txtMsg.Text = "Rhino Not Responging on COM" & CStr(CM1.CommPort) & " !!!"
-        MsgBox("Rhino Board not responding on COM" & CStr(CM1.CommPort) & vbCrLf + "Make sure no other USB-Serial Device is connected to your PC.", MsgBoxStyle.Critical)
+        txtMsg.Text = "Rhino Not Responging on COM" & CM1.CommPort & " !!!"
+        MsgBox("Rhino Board not responding on COM" & CM1.CommPort & vbCrLf + "Make sure no other USB-Serial Device is connected to your PC.", MsgBoxStyle.Critical)
     End Sub
 
     Private Sub cmdTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTest.Click

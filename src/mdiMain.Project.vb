@@ -110,7 +110,6 @@ Partial Public Class mdiMain
     saveFileDialog.FileName = ActiveMdiChild.Text
 
     If (saveFileDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK) Then
-      Dim FileName = saveFileDialog.FileName
       ' This expects the editor control to sit at CodeTextBoxItemIndex in the child's Controls.
       Dim CodeSaved As Boolean = SaveTextToFile(ActiveMdiChild.Controls(CodeTextBoxItemIndex).Text, saveFileDialog.FileName, "")
       If (Not CodeSaved) Then
