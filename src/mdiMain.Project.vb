@@ -157,7 +157,7 @@ Partial Public Class mdiMain
     End If
   End Sub
 
-  Private Sub ExitToolsStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+  Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
     Me.Close()
   End Sub
 
@@ -199,7 +199,7 @@ NotExist:
   End Sub
 
 
-  Private Sub MDIParent1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub mdiMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     Dim i As Integer
     dgrid.Columns(0).Width = Panel2.Width
     dgrid.Height = Panel2.Height
